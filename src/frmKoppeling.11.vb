@@ -137,7 +137,7 @@ Partial Friend Class frmKoppeling
                         giOpleiding = 1
                     End If
                 Else
-                    giOpleiding = Me.GetNextNrFromCommaString(Command(), giStart)
+                    giOpleiding = Me.GetNextNrFromCommaString(Microsoft.VisualBasic.Command(), giStart)
                 End If
 
                 ' gsOpleiding must be set before DoFillSettings, because dGetSetting chooses the
