@@ -326,9 +326,9 @@ ErrorHandler:
         If Not recSrc.EOF Then
             ' "Ja" and "Nee" become 1 and 0 so that callers can pass the result through Val into a
             ' CheckState. A Null Waarde becomes "" through the concatenation.
-            If recSrc.Fields("Waarde").Value = "Ja" Then
+            If "" & recSrc.Fields("Waarde").Value = "Ja" Then
                 dGetSetting = 1
-            ElseIf recSrc.Fields("Waarde").Value = "Nee" Then
+            ElseIf "" & recSrc.Fields("Waarde").Value = "Nee" Then
                 dGetSetting = 0
             Else
                 dGetSetting = "" & recSrc.Fields("Waarde").Value
