@@ -8,7 +8,7 @@ Module Runner
     <STAThread>
     Sub Main()
         Dim passed, failed As Integer
-        For Each testClass As Type In GetType(Runner).Assembly.GetTypes().OrderBy(Function(t) t.Name)
+        For Each testClass As Type In GetType(Runner).Assembly.GetTypes().OrderBy(Function(t) t.Name <> "StartTests").ThenBy(Function(t) t.Name)
             For Each test As MethodInfo In testClass.GetMethods().Where(Function(m) m.IsDefined(GetType(FactAttribute), False)).OrderBy(Function(m) m.MetadataToken)
                 Try
                     test.Invoke(Activator.CreateInstance(testClass), Nothing)

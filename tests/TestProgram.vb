@@ -8,8 +8,31 @@ Friend Module TestProgram
     Public ReadOnly DataFolder As String = Path.Combine(Path.GetTempPath(), "untis-tests-" & Process.GetCurrentProcess().Id)
     Private started As Boolean
 
+    ''' <summary>The texts of the message boxes the program showed; each is closed (No, Cancel) once read.</summary>
+    Public ReadOnly Messages As New List(Of String)
+
     ''' <summary>What to do with a dialog when it opens (from a timer, as a user would).</summary>
-    Public Answer As Action(Of Form) = Sub(f) If TypeOf f Is frmOpleidingen Then DirectCast(f, frmOpleidingen).cmdOk.PerformClick()
+    Public Answer As Action(Of Form) = AddressOf AnswerAsUser
+
+    Public Sub AnswerAsUser(ByVal f As Form)
+        If TypeOf f Is frmOpleidingen Then
+            DirectCast(f, frmOpleidingen).cmdOk.PerformClick()
+        ElseIf f.GetType().Name = "MessageBoxForm" Then
+            Messages.Add(String.Join("|", f.GetType().GetFields(BindingFlags.NonPublic Or BindingFlags.Instance).Where(Function(x) x.FieldType Is GetType(String)).Select(Function(x) CStr(x.GetValue(f)))))
+            f.Close()
+        End If
+    End Sub
+
+    ''' <summary>A fresh copy of a folder of test data.</summary>
+    Public Function CopyData(ByVal name As String) As String
+        Dim target As String = Path.Combine(DataFolder, name)
+        If Directory.Exists(target) Then Directory.Delete(target, True)
+        Directory.CreateDirectory(target)
+        For Each f As String In Directory.GetFiles(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data", name))
+            File.Copy(f, Path.Combine(target, Path.GetFileName(f)))
+        Next
+        Return target
+    End Function
 
     Private WithEvents answerer As New Timer With {.Interval = 50}
 

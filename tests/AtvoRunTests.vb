@@ -1,0 +1,39 @@
+Public Class AtvoRunTests
+    Private Shared ReadOnly Sources As String() = {"raamwerk.csv", "opl-vak.csv", "doc-vak.csv", "leerling-vak.csv", "timetable.txt", "timetablebasic.txt", "coursechoice.txt", "lesson.txt"}
+
+    ''' <summary>Chooses the @VO files 0-7 and the targets 8-10 as a user does, for 4 March 2024.</summary>
+    Friend Shared Function ChooseFiles(ByVal frm As frmKoppeling) As String
+        Dim folder As String = CopyData("atvo")
+        For i As Short = 0 To 10
+            frm.txtCSV(i).Text = Path.Combine(folder, If(i < 8, Sources(i), {"lesgroepen.csv", "basisrooster.csv", "dagrooster.csv"}(i - 8)))
+            frm.chkImporteer(i).Checked = True
+        Next
+        frm.DateTimePicker1.Value = New Date(2024, 3, 4)
+        frm.DateTimePicker2.Value = New Date(2024, 3, 4)
+        Return folder
+    End Function
+
+    <Fact>
+    Public Sub RunWritesTheThreeAtvoFilesAndTheErrorLog()
+        Dim frm As frmKoppeling = MainForm()
+        Dim folder As String = ChooseFiles(frm)
+        Messages.Clear()
+
+        frm.cmdStart.PerformClick()
+
+        Dim runDay As String = Today.ToString("dd-MM")
+        Assert.Equal({"1,1001,""4A"",301,40", "1,1001,""4A"",302,40", "1,1002,""4B"",301,40"},
+                     File.ReadAllLines(Path.Combine(folder, "lesgroepen " & runDay & ".csv")))
+        Assert.Equal({"1,5001,""4A"",1 ,1,10,1001,301,0,""N""", "1,5001,""4B"",2 ,1,10,1001,301,0,""N""", "1,5002,""4A"",3 ,1,10,1002,302,0,""N"""},
+                     File.ReadAllLines(Path.Combine(folder, "basisrooster " & runDay & ".csv")).OrderBy(Function(l) l.Split(","c)(3)).ToArray())
+        Assert.Equal({"1,2024-03-04,5001,""4A"",1 ,1,10,1001,301,0,""N""", "1,2024-03-04,5001,""4B"",2 ,1,10,1001,301,0,""N"""},
+                     File.ReadAllLines(Path.Combine(folder, "dagrooster 04-03.csv")).OrderBy(Function(l) l.Split(","c)(4)).ToArray())
+        Dim log As String = File.ReadAllText(Path.Combine(DataFolder, "Foutverslag.log"))
+        Assert.Contains("Vak niet gevonden in leering_vak:  Vak fa, Leerling 1001, Les 4, Klas 4A", log)
+        Assert.Contains("Docent XYZ niet gevonden (uit dagrooster).", log)
+        Assert.Contains("Ruimte 999 niet gevonden (uit dagrooster).", log)
+        Assert.DoesNotContain("gym", log)
+        Assert.Contains(Messages, Function(m) m.Contains("Het proces is succesvol uitgevoerd."))
+        Assert.NotEqual("", frm.dGetSetting("Bestand_datum4", ""))
+    End Sub
+End Class
