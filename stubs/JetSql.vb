@@ -180,12 +180,12 @@ Namespace Global.ADODB
             For i As Integer = tokens.Count - 1 To 0 Step -1
                 If tokens(i) = "&" Then
                     Dim right As Integer() = RightOperand(tokens, i)
-                    tokens.Insert(right(1) + 1, ",'')")
-                    tokens.Insert(right(0), "ifnull(")
+                    tokens.InsertRange(right(1) + 1, {",''", ")"})
+                    tokens.InsertRange(right(0), {"ifnull", "("})
                     tokens(i) = "||"
                     Dim left As Integer() = LeftOperand(tokens, i)
-                    tokens.Insert(left(1) + 1, ",'')")
-                    tokens.Insert(left(0), "ifnull(")
+                    tokens.InsertRange(left(1) + 1, {",''", ")"})
+                    tokens.InsertRange(left(0), {"ifnull", "("})
                 End If
             Next
             Return tokens

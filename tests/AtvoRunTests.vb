@@ -36,4 +36,35 @@ Public Class AtvoRunTests
         Assert.Contains(Messages, Function(m) m.Contains("Het proces is succesvol uitgevoerd."))
         Assert.NotEqual("", frm.dGetSetting("Bestand_datum4", ""))
     End Sub
+
+    <Fact>
+    Public Sub UnderscoreRunFindsSubjectIdsWithTheJoinedUpdate()
+        Dim frm As frmKoppeling = MainForm()
+        Dim folder As String = ChooseFiles(frm)
+        frm.chkUnderScore.Checked = True
+        Try
+            frm.cmdStart.PerformClick()
+        Finally
+            frm.chkUnderScore.Checked = False
+        End Try
+
+        Assert.Equal({"1,1001,""4A"",301,40", "1,1001,""4A"",302,40", "1,1002,""4B"",301,40"},
+                     File.ReadAllLines(Path.Combine(folder, "lesgroepen " & Today.ToString("dd-MM") & ".csv")))
+    End Sub
+
+    <Fact>
+    Public Sub MissingOrEmptySourceFileGivesItsMessageAndNoExport()
+        Dim frm As frmKoppeling = MainForm()
+        Dim folder As String = ChooseFiles(frm)
+        Messages.Clear()
+        frm.txtCSV(2).Text = " "
+        frm.cmdStart.PerformClick()
+        File.WriteAllText(Path.Combine(folder, "doc-vak.csv"), "")
+        frm.txtCSV(2).Text = Path.Combine(folder, "doc-vak.csv")
+        frm.cmdStart.PerformClick()
+
+        Assert.Equal("Het bestand is niet aangegeven.", Messages(0).Split("|"c).First(Function(m) m.StartsWith("Het")))
+        Assert.Contains(Messages, Function(m) m.Contains("heeft een ongeldig scheidingsteken."))
+        Assert.Empty(Directory.GetFiles(folder, "lesgroepen*"))
+    End Sub
 End Class

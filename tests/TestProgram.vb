@@ -54,6 +54,24 @@ Friend Module TestProgram
         Return Global.UNTISkoppelingen.My.MyProject.Forms.frmKoppeling
     End Function
 
+    ''' <summary>The main form's open database.</summary>
+    Public Function Database() As ADODB.Connection
+        Return GetType(frmKoppeling).GetField("conImport", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(MainForm())
+    End Function
+
+    ''' <summary>The rows of a query on the main form's database, one string a row.</summary>
+    Public Function Rows(ByVal sql As String) As String()
+        Dim rs As New ADODB.Recordset
+        Dim result As New List(Of String)
+        rs.Open(sql, Database(), ADODB.CursorTypeEnum.adOpenStatic)
+        Do While Not rs.EOF
+            result.Add(String.Join("|", Enumerable.Range(0, rs.Fields.Count).Select(Function(i) If(IsDBNull(rs.Fields(i).Value), "Null", CStr(rs.Fields(i).Value)))))
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        Return result.ToArray()
+    End Function
+
     ''' <summary>Calls a private member of the main form.</summary>
     Public Function Run(ByVal name As String, ParamArray args As Object()) As Object
         Return GetType(frmKoppeling).InvokeMember(name, BindingFlags.InvokeMethod Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance, Nothing, MainForm(), args)
