@@ -14,8 +14,15 @@ Friend Module TestProgram
     ''' <summary>What to do with a dialog when it opens (from a timer, as a user would).</summary>
     Public Answer As Action(Of Form) = AddressOf AnswerAsUser
 
+    ''' <summary>How a test answers the next dialog the program opens.</summary>
+    Public Dialog As Action(Of Form)
+
     Public Sub AnswerAsUser(ByVal f As Form)
-        If TypeOf f Is frmOpleidingen Then
+        If Dialog IsNot Nothing Then
+            Dim answer As Action(Of Form) = Dialog
+            Dialog = Nothing
+            answer(f)
+        ElseIf TypeOf f Is frmOpleidingen Then
             DirectCast(f, frmOpleidingen).cmdOk.PerformClick()
         ElseIf f.GetType().Name = "MessageBoxForm" Then
             Messages.Add(String.Join("|", f.GetType().GetFields(BindingFlags.NonPublic Or BindingFlags.Instance).Where(Function(x) x.FieldType Is GetType(String)).Select(Function(x) CStr(x.GetValue(f)))))
@@ -42,12 +49,19 @@ Friend Module TestProgram
         Next
     End Sub
 
-    Public Function MainForm() As frmKoppeling
+    ''' <summary>The main form, started for the administration app (0 @VO, 1 Magister, 2 Noise).</summary>
+    Public Function MainForm(Optional ByVal app As Short = 0) As frmKoppeling
+        If started AndAlso giApp <> app Then
+            ' Closed as a user closes it, then started again with the other administration.
+            Global.UNTISkoppelingen.My.MyProject.Forms.frmKoppeling.Close()
+            Global.UNTISkoppelingen.My.MyProject.Forms.frmKoppeling = Nothing
+            started = False
+        End If
         If Not started Then
             started = True
             Directory.CreateDirectory(DataFolder)
             gsDataFolder = DataFolder
-            secIniSetStr("ALGEMEEN", "Opstarten", "0", False)
+            secIniSetStr("ALGEMEEN", "Opstarten", CStr(app), False)
             answerer.Start()
             Global.UNTISkoppelingen.My.MyProject.Forms.frmKoppeling.Show()
         End If
