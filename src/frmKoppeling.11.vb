@@ -465,7 +465,7 @@ ErrorHandler:
         End If
     End Sub
 
-    Private Sub txtNoiseVolgnr_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtNoiseVolgnr_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtNoiseVolgnr.KeyPress
         Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
         ' Only digits and backspace get through. Handled = True drops the key.
         If Not IsNumeric(Chr(KeyAscii)) And KeyAscii <> 8 Then

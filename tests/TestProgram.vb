@@ -51,12 +51,7 @@ Friend Module TestProgram
 
     ''' <summary>The main form, started for the administration app (0 @VO, 1 Magister, 2 Noise).</summary>
     Public Function MainForm(Optional ByVal app As Short = 0) As frmKoppeling
-        If started AndAlso giApp <> app Then
-            ' Closed as a user closes it, then started again with the other administration.
-            Global.UNTISkoppelingen.My.MyProject.Forms.frmKoppeling.Close()
-            Global.UNTISkoppelingen.My.MyProject.Forms.frmKoppeling = Nothing
-            started = False
-        End If
+        If started AndAlso giApp <> app Then CloseProgram()
         If Not started Then
             started = True
             Directory.CreateDirectory(DataFolder)
@@ -67,6 +62,13 @@ Friend Module TestProgram
         End If
         Return Global.UNTISkoppelingen.My.MyProject.Forms.frmKoppeling
     End Function
+
+    ''' <summary>Closes the main form as a user does; the next MainForm starts the program again.</summary>
+    Public Sub CloseProgram()
+        Global.UNTISkoppelingen.My.MyProject.Forms.frmKoppeling.Close()
+        Global.UNTISkoppelingen.My.MyProject.Forms.frmKoppeling = Nothing
+        started = False
+    End Sub
 
     ''' <summary>The main form's open database.</summary>
     Public Function Database() As ADODB.Connection
