@@ -293,7 +293,7 @@ ErrorHandler:
     End Sub
     ''' <summary>
     ''' Returns True at the first visible, filled-in source (indices 0 to 7) whose file time is
-    ''' later than its stored Bestand_datum value. Missing files are skipped, and the result is
+    ''' a second or more later than its stored Bestand_datum value (stored in whole seconds). Missing files are skipped, and the result is
     ''' False when none is newer.
     ''' </summary>
     Private Function CheckOnNewFile() As Boolean
@@ -302,8 +302,8 @@ ErrorHandler:
 
         For i = 0 To 7
             If txtCSV(i).Visible And txtCSV(i).Text <> "" Then
-                BestandsDatum = dGetSetting("Bestand_datum" & i, "0", Nothing)
-                If Not Dir(txtCSV(i).Text) = "" Then If (FileDateTime(txtCSV(i).Text) > BestandsDatum) Then Return True
+                BestandsDatum = dGetSetting("Bestand_datum" & i, Date.MinValue, Nothing)
+                If Not Dir(txtCSV(i).Text) = "" Then If DateDiff(DateInterval.Second, BestandsDatum, FileDateTime(txtCSV(i).Text)) > 0 Then Return True
             End If
         Next i
 

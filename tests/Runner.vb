@@ -8,7 +8,9 @@ Module Runner
     <STAThread>
     Sub Main()
         Dim passed, failed As Integer
-        For Each testClass As Type In GetType(Runner).Assembly.GetTypes().OrderBy(Function(t) t.Name <> "StartTests").ThenBy(Function(t) t.Name)
+        ' A test of a start with a command line runs its class in a process of its own (UnattendedTests).
+        Dim only As String = Environment.GetEnvironmentVariable("UNTIS_TEST_CLASS")
+        For Each testClass As Type In GetType(Runner).Assembly.GetTypes().Where(Function(t) If(only, "") = If(t.Name.StartsWith("CommandLine"), t.Name, "")).OrderBy(Function(t) t.Name <> "StartTests").ThenBy(Function(t) t.Name)
             For Each test As MethodInfo In testClass.GetMethods().Where(Function(m) m.IsDefined(GetType(FactAttribute), False)).OrderBy(Function(m) m.MetadataToken)
                 Try
                     test.Invoke(Activator.CreateInstance(testClass), Nothing)

@@ -30,13 +30,14 @@ Friend Module TestProgram
         End If
     End Sub
 
-    ''' <summary>A fresh copy of a folder of test data.</summary>
+    ''' <summary>A fresh copy of a folder of test data, its files newer than any run so far.</summary>
     Public Function CopyData(ByVal name As String) As String
         Dim target As String = Path.Combine(DataFolder, name)
         If Directory.Exists(target) Then Directory.Delete(target, True)
         Directory.CreateDirectory(target)
         For Each f As String In Directory.GetFiles(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data", name))
             File.Copy(f, Path.Combine(target, Path.GetFileName(f)))
+            File.SetLastWriteTime(Path.Combine(target, Path.GetFileName(f)), Now)
         Next
         Return target
     End Function
@@ -68,6 +69,16 @@ Friend Module TestProgram
         Global.UNTISkoppelingen.My.MyProject.Forms.frmKoppeling.Close()
         Global.UNTISkoppelingen.My.MyProject.Forms.frmKoppeling = Nothing
         started = False
+    End Sub
+
+    ''' <summary>Lets the program's timers run (in a modal loop, as while a dialog is open) until done or the time is up.</summary>
+    Public Sub WaitUntil(ByVal done As Func(Of Boolean), ByVal seconds As Integer)
+        Dim until As Date = Now.AddSeconds(seconds)
+        Using waiting As New Form With {.ShowInTaskbar = False}, check As New Timer With {.Interval = 50}
+            AddHandler check.Tick, Sub() If done() OrElse Now > until Then waiting.Close()
+            check.Start()
+            waiting.ShowDialog()
+        End Using
     End Sub
 
     ''' <summary>The main form's open database.</summary>
