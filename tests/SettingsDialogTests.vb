@@ -1,0 +1,70 @@
+Public Class SettingsDialogTests
+    <Fact>
+    Public Sub InstellingenConvertRoomsFormatHoursAndLeaveTheDateOut()
+        Dim frm As frmKoppeling = MainForm()
+        Dim folder As String = AtvoRunTests.ChooseFiles(frm)
+        Dialog = Sub(f)
+                     Dim settings As frmInstellingen = f
+                     settings.txtConversieFile.Text = Path.Combine(folder, "lokalen.txt")
+                     settings.cmdToevoegen.PerformClick()
+                     settings.txtLokaal(0).Text = "999"
+                     settings.txtLokaal(1).Text = "101"
+                     GetType(Control).GetMethod("OnValidating", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(settings.txtLokaal(1), {New ComponentModel.CancelEventArgs()})
+                     settings.optUurveldoptie(2).Checked = True
+                     settings.chkDatumExportbestanden.CheckState = CheckState.Unchecked
+                     settings.cmdOk.PerformClick()
+                 End Sub
+        frm.cmdInstellingen.PerformClick()
+        Try
+            frm.cmdStart.PerformClick()
+        Finally
+            frm.dSaveSetting("Conversietabel-lokalen", "")
+            frm.dSaveSetting("UurveldOptie", "0")
+            frm.dSaveSetting("DatumToevoegen", "1")
+        End Try
+
+        Assert.Equal({"999,101"}, File.ReadAllLines(Path.Combine(folder, "lokalen.txt")))
+        Assert.Contains("1,2024-03-04,5002,""4A"",03,1,10,1001,302,0,""N""", File.ReadAllLines(Path.Combine(folder, "dagrooster.csv")))
+        Assert.True(File.Exists(Path.Combine(folder, "lesgroepen.csv")))
+    End Sub
+
+    <Fact>
+    Public Sub ClosingSavesTheFormsSettingsForTheNextStart()
+        MainForm().txtCSV(1).Text = "opleidingen.csv"
+        MainForm().chkImporteer(1).CheckState = CheckState.Unchecked
+
+        CloseProgram()
+
+        Assert.Equal("opleidingen.csv", MainForm().txtCSV(1).Text)
+        Assert.Equal(CheckState.Unchecked, MainForm().chkImporteer(1).CheckState)
+    End Sub
+
+    <Fact>
+    Public Sub DepartmentsRefuseEmptyAndDoubleNamesAndFollowTheList()
+        MainForm()
+        Dim department As Short = giOpleiding
+        Dim name As String = gsOpleiding
+        Dim frmOpl As New frmOpleidingen
+        frmOpl.cboOpleidingen.Items.Add("Standaard")
+        frmOpl.Show()
+        Messages.Clear()
+        Try
+            For Each naam As String In {"", " standaard ", "Bouw"}
+                frmOpl.cmdToevoegen.PerformClick()
+                frmOpl.txtAfdeling.Text = naam
+                frmOpl.btnAfdelingToevoegen.PerformClick()
+            Next
+            Assert.Equal(2, frmOpl.cboOpleidingen.Items.Count)
+            frmOpl.cmdOk.PerformClick()
+
+            Assert.Equal(2, giOpleiding)
+            Assert.Equal("Bouw", secIniGetStr("ALGEMEEN", "OPLEIDING2", "", True))
+            Assert.Contains(Messages, Function(m) m.Contains("Voer de naam in van de afdeling."))
+            Assert.Contains(Messages, Function(m) m.Contains("De afdeling is al toegevoegd aan de lijst."))
+        Finally
+            secIniSetStr("ALGEMEEN", "OPLEIDING2", "", True)
+            giOpleiding = department
+            gsOpleiding = name
+        End Try
+    End Sub
+End Class
