@@ -293,8 +293,8 @@ ErrorHandler:
     End Sub
     ''' <summary>
     ''' Returns True at the first visible, filled-in source (indices 0 to 7) whose file time is
-    ''' a second or more later than its stored Bestand_datum value (stored in whole seconds). Missing files are skipped, and the result is
-    ''' False when none is newer.
+    ''' a second or more later than its stored Bestand_datum value (stored in whole seconds).
+    ''' Missing files are skipped, and the result is False when none is newer.
     ''' </summary>
     Private Function CheckOnNewFile() As Boolean
         Dim i As Short

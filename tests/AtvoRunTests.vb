@@ -1,16 +1,10 @@
 Public Class AtvoRunTests
-    Private Shared ReadOnly Sources As String() = {"raamwerk.csv", "opl-vak.csv", "doc-vak.csv", "leerling-vak.csv", "timetable.txt", "timetablebasic.txt", "coursechoice.txt", "lesson.txt"}
+    ''' <summary>The @VO files 0-7 and the targets 8-10, in the order of the form's boxes.</summary>
+    Friend Shared ReadOnly Files As String() = {"raamwerk.csv", "opl-vak.csv", "doc-vak.csv", "leerling-vak.csv", "timetable.txt", "timetablebasic.txt", "coursechoice.txt", "lesson.txt", "lesgroepen.csv", "basisrooster.csv", "dagrooster.csv"}
 
-    ''' <summary>Chooses the @VO files 0-7 and the targets 8-10 as a user does, for 4 March 2024.</summary>
+    ''' <summary>Chooses the @VO files as a user does, for 4 March 2024.</summary>
     Friend Shared Function ChooseFiles(ByVal frm As frmKoppeling) As String
-        Dim folder As String = CopyData("atvo")
-        For i As Short = 0 To 10
-            frm.txtCSV(i).Text = Path.Combine(folder, If(i < 8, Sources(i), {"lesgroepen.csv", "basisrooster.csv", "dagrooster.csv"}(i - 8)))
-            frm.chkImporteer(i).Checked = True
-        Next
-        frm.DateTimePicker1.Value = New Date(2024, 3, 4)
-        frm.DateTimePicker2.Value = New Date(2024, 3, 4)
-        Return folder
+        Return TestProgram.ChooseFiles(frm, "atvo", 0, Files)
     End Function
 
     <Fact>

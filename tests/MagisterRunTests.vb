@@ -1,14 +1,6 @@
 Public Class MagisterRunTests
     Private Shared Function ChooseFiles(ByVal frm As frmKoppeling) As String
-        Dim folder As String = CopyData("magister")
-        Dim names As String() = {"timetable.txt", "timetablebasic.txt", "coursechoice.txt", "lesson.txt", "lesgroepen.csv", "basisrooster.csv", "dagrooster.csv"}
-        For i As Short = 4 To 10
-            frm.txtCSV(i).Text = Path.Combine(folder, names(i - 4))
-            frm.chkImporteer(i).Checked = True
-        Next
-        frm.DateTimePicker1.Value = New Date(2024, 3, 4)
-        frm.DateTimePicker2.Value = New Date(2024, 3, 4)
-        Return folder
+        Return TestProgram.ChooseFiles(frm, "magister", 4, AtvoRunTests.Files.Skip(4).ToArray())
     End Function
 
     Private Shared Function Lines(ByVal file As String) As String()

@@ -71,6 +71,18 @@ Friend Module TestProgram
         started = False
     End Sub
 
+    ''' <summary>Chooses a fresh copy of the data's files in the boxes from first on, checked, for 4 March 2024.</summary>
+    Public Function ChooseFiles(ByVal frm As frmKoppeling, ByVal data As String, ByVal first As Short, ByVal files As String()) As String
+        Dim folder As String = CopyData(data)
+        For i As Short = 0 To files.Length - 1
+            frm.txtCSV(first + i).Text = Path.Combine(folder, files(i))
+            frm.chkImporteer(first + i).Checked = True
+        Next
+        frm.DateTimePicker1.Value = New Date(2024, 3, 4)
+        frm.DateTimePicker2.Value = New Date(2024, 3, 4)
+        Return folder
+    End Function
+
     ''' <summary>Lets the program's timers run (in a modal loop, as while a dialog is open) until done or the time is up.</summary>
     Public Sub WaitUntil(ByVal done As Func(Of Boolean), ByVal seconds As Integer)
         Dim until As Date = Now.AddSeconds(seconds)

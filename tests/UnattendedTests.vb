@@ -55,7 +55,6 @@ Friend Module Departments
         Directory.CreateDirectory(DataFolder)
         Dim folders As New List(Of String)
         Dim ini As New List(Of String) From {"[ALGEMEEN]", "OPLEIDING1=Een", "OPLEIDING2=Twee"}
-        Dim names As String() = {"raamwerk.csv", "opl-vak.csv", "doc-vak.csv", "leerling-vak.csv", "timetable.txt", "timetablebasic.txt", "coursechoice.txt", "lesson.txt", "lesgroepen.csv", "basisrooster.csv", "dagrooster.csv"}
         For Each department As String In {"Een", "Twee"}
             Dim source As String = CopyData("atvo")
             Dim folder As String = Path.Combine(DataFolder, department)
@@ -64,7 +63,7 @@ Friend Module Departments
             folders.Add(folder)
             ini.Add("[" & department & "]")
             For i As Integer = 0 To 10
-                ini.Add("Bestand" & i & "=" & Path.Combine(folder, names(i)))
+                ini.Add("Bestand" & i & "=" & Path.Combine(folder, AtvoRunTests.Files(i)))
                 ini.Add("Importerenbestand" & i & "=1")
             Next
         Next
