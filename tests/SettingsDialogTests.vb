@@ -67,4 +67,58 @@ Public Class SettingsDialogTests
             gsOpleiding = name
         End Try
     End Sub
+
+    <Fact>
+    Public Sub InifileButtonCreatesTheIniWhenThereIsNone()
+        MainForm()
+        Dim ini As String = Path.Combine(DataFolder, "UNTISkoppelingAtvo.ini")
+        Dim kept As String = File.ReadAllText(ini)
+        File.Delete(ini)
+        Dialog = Sub(f)
+                     Dim frmOpl As frmOpleidingen = f
+                     frmOpl.cmdToevoegen.PerformClick()
+                     frmOpl.txtAfdeling.Text = "Standaard"
+                     frmOpl.btnAfdelingToevoegen.PerformClick()
+                     frmOpl.cmdOk.PerformClick()
+                 End Sub
+        Try
+            ' The designer hides the button, so its handler is called as a click would.
+            Run("cmdInifile_Click", Nothing, Nothing)
+
+            Assert.Contains("aanmaak ini-file=", File.ReadAllText(ini))
+            Assert.Equal(1, giOpleiding)
+        Finally
+            File.WriteAllText(ini, kept)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub WerkmapIsStoredAndGetsTheOldFoldersFiles()
+        Dim frm As frmKoppeling = MainForm()
+        Dim folder As String = Directory.CreateDirectory(DataFolder & "-werkmap").FullName
+        Dialog = Sub(f)
+                     ' As a user: My Computer, its first disk, then down the folder's path.
+                     Dim tree As TreeView = f.Controls.OfType(Of TreeView).Single()
+                     Dim node As TreeNode = tree.Nodes(0).Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "My Computer")
+                     node.Expand()
+                     node = node.Nodes(0)
+                     For Each part As String In folder.Split({"/"c}, StringSplitOptions.RemoveEmptyEntries)
+                         node.Expand()
+                         node = node.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = part)
+                     Next
+                     tree.SelectedNode = node
+                     f.Controls.OfType(Of Button).Single(Function(b) b.Text = "OK").PerformClick()
+                 End Sub
+        Try
+            frm.cmdSelectWerkmap.PerformClick()
+
+            Assert.Equal(folder, getDataDirFromRegister())
+            Assert.Equal(folder, gsDataFolder)
+            Assert.True(File.Exists(Path.Combine(folder, "UNTISkoppelingAtvo.ini")))
+        Finally
+            SetDataDirFromRegister(DataFolder)
+            gsDataFolder = DataFolder
+            frm.txtWerkmap.Text = DataFolder
+        End Try
+    End Sub
 End Class

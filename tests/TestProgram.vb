@@ -1,8 +1,8 @@
 Imports System.Reflection
 
 ''' <summary>
-''' Starts the program once, as a user does: a stored choice of administration, the department chosen in
-''' frmOpleidingen, the main form shown. Dialogs the program opens are answered by Answer.
+''' Starts the program once, as a user does: a stored work folder and choice of administration, the department
+''' chosen in frmOpleidingen, the main form shown. Dialogs the program opens are answered by Answer.
 ''' </summary>
 Friend Module TestProgram
     Public ReadOnly DataFolder As String = Path.Combine(Path.GetTempPath(), "untis-tests-" & Process.GetCurrentProcess().Id)
@@ -56,7 +56,7 @@ Friend Module TestProgram
         If Not started Then
             started = True
             Directory.CreateDirectory(DataFolder)
-            gsDataFolder = DataFolder
+            Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\UNTISkoppeling\").SetValue("Werkmap", DataFolder)
             secIniSetStr("ALGEMEEN", "Opstarten", CStr(app), False)
             answerer.Start()
             Global.UNTISkoppelingen.My.MyProject.Forms.frmKoppeling.Show()
