@@ -59,14 +59,7 @@ Namespace Global.ADOX
             Dim folder As String = ADODB.JetSql.LocalPath(CStr(tbl.Properties("Jet OLEDB:Link Datasource").Value))
             Dim file As String = CStr(tbl.Properties("Jet OLEDB:Remote Table Name").Value)
             Dim schema As TextSchema = TextSchema.Read(IO.Path.Combine(folder, "Schema.ini"), file)
-            Dim columns As New List(Of String)
-            For i As Integer = 0 To schema.Columns.Count - 1
-                columns.Add("[" & schema.Columns(i) & "] " & ADODB.JetSql.SqlType(schema.Types(i)))
-            Next
-            Using cmd As New SqliteCommand("CREATE TABLE [" & tbl.Name & "] (" & String.Join(", ", columns) & ")", db)
-                cmd.ExecuteNonQuery()
-            End Using
-            ADODB.JetSql.InsertRows(db, tbl.Name, schema.Columns, schema.ReadRows(IO.Path.Combine(folder, file)))
+            ADODB.JetSql.CreateTable(db, tbl.Name, schema.Columns, schema.Types, schema.ReadRows(IO.Path.Combine(folder, file)))
         End Sub
     End Class
 

@@ -256,18 +256,11 @@ Namespace Global.ADODB
             Dim table As String = Unbracket(tokens(nameAt))
             tokens.RemoveRange(intoAt, nameAt - intoAt + 1)
             Dim result As ResultTable = Read(db, Join(tokens), values, 0, "")
-            Dim columns As New List(Of String)
-            For i As Integer = 0 To result.Columns.Count - 1
-                columns.Add("[" & result.Columns(i) & "] " & SqlType(result.Types(i)))
-            Next
-            Using cmd As New SqliteCommand("CREATE TABLE [" & table & "] (" & String.Join(", ", columns) & ")", db)
-                cmd.ExecuteNonQuery()
-            End Using
-            InsertRows(db, table, result.Columns, result.Rows)
+            CreateTable(db, table, result.Columns, result.Types, result.Rows)
             Return result.Rows.Count
         End Function
 
-        Friend Function SqlType(ByVal type As DataTypeEnum) As String
+        Private Function SqlType(ByVal type As DataTypeEnum) As String
             Select Case type
                 Case DataTypeEnum.adSmallInt : Return "SMALLINT"
                 Case DataTypeEnum.adInteger : Return "INTEGER"
@@ -278,8 +271,16 @@ Namespace Global.ADODB
             End Select
         End Function
 
-        Friend Sub InsertRows(ByVal db As SqliteConnection, ByVal table As String, ByVal columns As List(Of String), ByVal rows As IEnumerable(Of Object()))
-            Dim sql As String = "INSERT INTO [" & table & "] ([" & String.Join("], [", columns) & "]) VALUES (" & String.Join(", ", columns.Select(Function(c) "?")) & ")"
+        ''' <summary>A new table with these columns and column types, filled with the rows.</summary>
+        Friend Sub CreateTable(ByVal db As SqliteConnection, ByVal table As String, ByVal columns As List(Of String), ByVal types As List(Of DataTypeEnum), ByVal rows As IEnumerable(Of Object()))
+            Using cmd As New SqliteCommand("CREATE TABLE [" & table & "] (" & String.Join(", ", columns.Select(Function(c, i) "[" & c & "] " & SqlType(types(i)))) & ")", db)
+                cmd.ExecuteNonQuery()
+            End Using
+            ExecuteEach(db, "INSERT INTO [" & table & "] ([" & String.Join("], [", columns) & "]) VALUES (" & String.Join(", ", columns.Select(Function(c) "?")) & ")", rows)
+        End Sub
+
+        ''' <summary>Runs the statement once for each row of values, in one transaction.</summary>
+        Private Sub ExecuteEach(ByVal db As SqliteConnection, ByVal sql As String, ByVal rows As IEnumerable(Of Object()))
             Using transaction As SqliteTransaction = db.BeginTransaction()
                 For Each row As Object() In rows
                     Using cmd As SqliteCommand = NewCommand(db, sql, row)
@@ -318,15 +319,8 @@ Namespace Global.ADODB
                 Join(tokens.Skip(NextToken(tokens, -1, 1) + 1).Take(setAt - NextToken(tokens, -1, 1) - 1)) &
                 If(whereAt < 0, "", Join(tokens.Skip(whereAt)))
             Dim result As ResultTable = Read(db, sql, values, 0, "")
-            Dim update As String = "UPDATE [" & table & "] SET " & String.Join(", ", targets) & " WHERE rowid = ?"
-            Using transaction As SqliteTransaction = db.BeginTransaction()
-                For Each row As Object() In result.Rows
-                    Using cmd As SqliteCommand = NewCommand(db, update, row.Skip(1).Concat({row(0)}).ToArray())
-                        cmd.ExecuteNonQuery()
-                    End Using
-                Next
-                transaction.Commit()
-            End Using
+            ExecuteEach(db, "UPDATE [" & table & "] SET " & String.Join(", ", targets) & " WHERE rowid = ?",
+                        result.Rows.Select(Function(row) row.Skip(1).Concat({row(0)}).ToArray()))
             Return result.Rows.Count
         End Function
 
