@@ -58,6 +58,7 @@ Public Class AtvoRunTests
         frm.cmdStart.PerformClick()
 
         Assert.Equal("Het bestand is niet aangegeven.", Messages(0).Split("|"c).First(Function(m) m.StartsWith("Het")))
+        Assert.Contains(Messages, Function(m) m.Contains("Het bestand " & frm.txtCSV(2).Text & " is leeg."))
         Assert.Contains(Messages, Function(m) m.Contains("heeft een ongeldig scheidingsteken."))
         Assert.Empty(Directory.GetFiles(folder, "lesgroepen*"))
     End Sub
