@@ -113,6 +113,7 @@ Module Module1
             Else
                 getDataDirFromRegister = ""
             End If
+            OpleidingKEY.Close()
         Catch ex As Exception
             getDataDirFromRegister = ""
         End Try
@@ -227,9 +228,9 @@ secIniGetStrLocalErr:
         algSQLDate = ""
         If IsDate(vDate) = False Then Exit Function
 
-        ' Example: with gDateSep "#", 4 March 2024 gives "#03/04/2024#". In a .NET format string,
-        ' "/" becomes the current culture's date separator.
-        algSQLDate = gDateSep & Format(vDate, "MM/dd/yyyy") & gDateSep
+        ' Example: with gDateSep "#", 4 March 2024 gives "#03/04/2024#". The slashes are escaped,
+        ' because in a .NET format string "/" becomes the current culture's date separator.
+        algSQLDate = gDateSep & Format(vDate, "MM\/dd\/yyyy") & gDateSep
     End Function
     ''' <summary>
     ''' 2012: Verschuiving van ini-file variabele naar registry => niet meer persoon-afhankelijk

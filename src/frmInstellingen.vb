@@ -379,9 +379,10 @@ ErrorHandler:
 
         If lstConversie.SelectedIndex = -1 Then GanaarlegeRegel()
         ' Either box rewrites the whole selected row from both boxes, joined by a tab. When
-        ' nothing is selected, a blank row is selected or added first.
+        ' nothing is selected, a blank row is selected or added first. A row that differs from the
+        ' boxes counts as an edit.
+        If Compatibility.VB6.GetItemString(lstConversie, lstConversie.SelectedIndex) <> txtLokaal(0).Text & vbTab & txtLokaal(1).Text Then bListChanged = True
         Compatibility.VB6.SetItemString(lstConversie, lstConversie.SelectedIndex, txtLokaal(0).Text & vbTab & txtLokaal(1).Text)
-        If Me.ActiveControl Is txtLokaal(Index) Then bListChanged = True
 
         eventArgs.Cancel = Cancel
     End Sub

@@ -217,6 +217,7 @@ Partial Friend Class frmKoppeling
 
 ErrorHandler:
 
+        Me.Cursor = System.Windows.Forms.Cursors.Default
         Call DoAnimation(False)
         Call algMSG("Fout tijdens uitvoeren querie: '" & sQuerieName & "'" & vbCr & Err.Description)
 
@@ -230,9 +231,8 @@ ErrorHandler:
     End Sub
 
     ''' <summary>
-    ''' Every call deletes the work database in the working folder and copies a fresh one from the
-    ''' application folder, so rows stored there earlier, including Settings rows, do not survive a
-    ''' reopen.
+    ''' The work database in the working folder is copied from the application folder only when it
+    ''' is not there yet, so rows stored there earlier, including Settings rows, survive a reopen.
     ''' </summary>
     Public Function DoOpenConnection() As Boolean
         On Error GoTo ErrorHandler
@@ -241,13 +241,12 @@ ErrorHandler:
 
         gsDatabase = txtWerkmap.Text & "\" & "UNTISkoppeling.mdb"
 
-        If Dir(Application.ExecutablePath & "\UNTISkoppeling.mdb") <> "" Then
-            Call algMSG("De database " & Application.ExecutablePath & "\UNTISkoppeling.mdb" & " kon niet gevonden worden. Neem contact op met uw systeembeheerder of leverancier.")
+        If Dir(My.Application.Info.DirectoryPath & "\UNTISkoppeling.mdb") = "" Then
+            Call algMSG("De database " & My.Application.Info.DirectoryPath & "\UNTISkoppeling.mdb" & " kon niet gevonden worden. Neem contact op met uw systeembeheerder of leverancier.")
             End
             Return False
         End If
 
-        If Dir(gsDatabase) <> "" Then Kill(gsDatabase)
         If Dir(gsDatabase) = "" Then
             FileCopy(My.Application.Info.DirectoryPath & "\UNTISkoppeling.mdb", gsDatabase)
         End If

@@ -1073,7 +1073,7 @@ Partial Friend Class frmKoppeling
 		' CDialogSave
 		' 
 		Me.CDialogSave.DefaultExt = "csv"
-		Me.CDialogSave.Filter = """Comma seperated files|*.csv"""
+		Me.CDialogSave.Filter = "Comma seperated files|*.csv"
 		' 
 		' fraWerkmap
 		' 

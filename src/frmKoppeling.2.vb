@@ -221,7 +221,7 @@ L0:
         Else
           Debug.Print("Niet gevonden")
         End If
-        If Not sLesgroepcode = "" Then
+        If InStr(r1.Fields("Klas").Value, "~") > 0 Then
           sLesgroepcode = sLes
         Else
           sLesgroepcode = r1.Fields("Klas").Value
@@ -270,6 +270,7 @@ L0:
     End If
     'DELETE ITEMS TO HERE !!!!!
 
+    If r2.State = ADODB.ObjectStateEnum.adStateOpen Then r2.Close()
     r1 = Nothing
   End Sub
   ''' <summary>
@@ -327,7 +328,7 @@ L0:
         Else
           Debug.Print("Niet gevonden")
         End If
-        If Not sLesgroepcode = "" Then
+        If InStr(r1.Fields("Lokaal").Value, "~") > 0 Then
           sLesgroepcode = sLes
         Else
           sLesgroepcode = r1.Fields("Lokaal").Value

@@ -46,10 +46,10 @@ Partial Friend Class frmKoppeling
                 Else
                     Debug.Print("Niet gevonden")
                 End If
-                ' A non-empty part means a split happened, so the text after the last tilde
-                ' becomes the final row: "101~102~103" adds 101 and 102 in the loop and 103 here.
-                ' Otherwise the full original value is used.
-                If Not Deel = "" Then Deel = Lokaal Else Deel = rst.Fields("Lokaal").Value
+                ' A tilde means a split happened, so the text after the last tilde becomes the
+                ' final row: "101~102~103" adds 101 and 102 in the loop and 103 here. Otherwise
+                ' the full original value is used.
+                If InStr(rst.Fields("Lokaal").Value, "~") > 0 Then Deel = Lokaal Else Deel = rst.Fields("Lokaal").Value
                 If Not Deel = "" Then
                     rstNew.AddNew()
                     For i = 0 To rstNew.Fields.Count - 1
@@ -123,7 +123,7 @@ Partial Friend Class frmKoppeling
                 Else
                     Debug.Print("Niet gevonden")
                 End If
-                If Not Deel = "" Then Deel = Klas Else Deel = rst.Fields("Klas").Value
+                If InStr(rst.Fields("Klas").Value, "~") > 0 Then Deel = Klas Else Deel = rst.Fields("Klas").Value
                 If Not Deel = "" Then
                     rstNew.AddNew()
                     For i = 1 To rstNew.Fields.Count - 1

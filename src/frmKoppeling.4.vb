@@ -76,7 +76,7 @@ Partial Friend Class frmKoppeling
             End If
         Next i
         ' The conversion table path comes from the settings, not from the form. If the file is
-        ' missing, its file name, delimiter and folder stay empty.
+        ' missing, the path is cleared, so the table is neither attached nor converted.
         folderbron(8) = dGetSetting("Conversietabel-lokalen", "", Nothing)
         If folderbron(8) <> "" Then
             If Dir(folderbron(8)) <> "" Then
@@ -84,6 +84,8 @@ Partial Friend Class frmKoppeling
                 tmp_extension(8) = Dir(folderbron(8))
                 tempPath(8) = GetDelimiter(folderbron(8))
                 folderSource(8) = Mid(folderbron(8), 1, Len(folderbron(8)) - Len(Dir(folderbron(8))) - 1)
+            Else
+                folderbron(8) = ""
             End If
         End If
 
@@ -396,7 +398,7 @@ Partial Friend Class frmKoppeling
                     End If
                     ' Single quotes in the typed codes are doubled so each stays one SQL literal.
                     ' Dag 1 to 7 maps to MA through ZO, and Uur fills both hour columns.
-                    sSQL = "SELECT DISTINCT '" & Replace(Me.txtNoiseRoostercode.Text, "'", "''") & "' AS volgnummer, 'I' AS Expr4, 'N' AS Expr5, '" & Replace(Me.txtNoiseBSWRcode.Text, "'", "''") & "' AS BSWRcode, '' AS Expr7, '' AS Expr8, Choose(TimeTableBasic.Dag,'MA','DI','WO','DO','VR','ZA','ZO') AS Dagaanduiding, TimeTableBasic.Uur, TimeTableBasic.Uur AS Uur2, Null AS Expr9, Null AS Expr10, '' AS Expr11, Null AS Expr12, Null AS Expr13, '' AS Expr14, '' AS Expr15, Null AS Expr16, Null AS Expr1, Null AS Expr2, TimeTableBasic.Lokaal, '' AS Expr3, 'DOC' AS Expr6, TimeTableBasic.Docent, '" & Replace(Me.txtNoiseRoostercode.Text, "'", "''") & "' AS Roostercode, TimeTableBasic.Klas, TimeTableBasic.Vak INTO tempBasisroosterNOISE"
+                    sSQL = "SELECT DISTINCT '" & Replace(Me.txtNoiseVolgnr.Text, "'", "''") & "' AS volgnummer, 'I' AS Expr4, 'N' AS Expr5, '" & Replace(Me.txtNoiseBSWRcode.Text, "'", "''") & "' AS BSWRcode, '' AS Expr7, '' AS Expr8, Choose(TimeTableBasic.Dag,'MA','DI','WO','DO','VR','ZA','ZO') AS Dagaanduiding, TimeTableBasic.Uur, TimeTableBasic.Uur AS Uur2, Null AS Expr9, Null AS Expr10, '' AS Expr11, Null AS Expr12, Null AS Expr13, '' AS Expr14, '' AS Expr15, Null AS Expr16, Null AS Expr1, Null AS Expr2, TimeTableBasic.Lokaal, '' AS Expr3, 'DOC' AS Expr6, TimeTableBasic.Docent, '" & Replace(Me.txtNoiseRoostercode.Text, "'", "''") & "' AS Roostercode, TimeTableBasic.Klas, TimeTableBasic.Vak INTO tempBasisroosterNOISE"
                     sSQL = sSQL & " FROM TimeTableBasic;"
                     If DoRunQuerie("MAKETABLE_Basisrooster_NOISE", sSQL) Then
                     End If

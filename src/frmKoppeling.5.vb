@@ -136,6 +136,7 @@ ERR_ORGANISATION:
         pgbAnimation.Visible = False
         lblComment.Text = ""
         algMSG(Err.Description)
+        If Not rs Is Nothing AndAlso rs.State = 1 Then rs.Close()
         rs = Nothing
     End Sub
     Public Sub DoFoutcodes()
@@ -214,10 +215,9 @@ ERR_ORGANISATION:
         sSQL = "SELECT Min([Datum]) AS Expr1 FROM TimeTable"
         rs.Open(sSQL, conImport, ADODB.CursorTypeEnum.adOpenStatic)
         If Not rs.EOF Then
-            ' A Null minimum means TimeTable holds no dates. The method returns here, so the later
-            ' checks, the closing log lines, SaveLog and the prompt are all skipped.
+            ' A Null minimum means TimeTable holds no dates, so only the period check is skipped.
             If IsDBNull(rs.Fields(0).Value) Then
-                Exit Sub
+                GoTo DagroosterDocenten
             End If
             dtStart = rs.Fields(0).Value
         End If
@@ -236,6 +236,7 @@ ERR_ORGANISATION:
         End If
 
         'geef de fouten die gevonden zijn!
+DagroosterDocenten:
         If rs.State = ADODB.ObjectStateEnum.adStateOpen Then rs.Close()
 
         lblComment.Text = "Controleren fouten voor dagrooster (docenten)..."

@@ -44,8 +44,9 @@ Partial Friend Class frmKoppeling
         pgb.Value = 0
         ' Empties the work table so each run starts only from this import's data.
         conImport.Execute("Delete * from tempLesgroepen")
-        ' A static cursor gives a real RecordCount, which sets the progress bar maximum.
-        rs.Open("Select Distinct Vak, Klas ,les from TimeTable WHERE  not isnull(Vak) AND  Not isnull(Klas) ", conImport, ADODB.CursorTypeEnum.adOpenStatic)
+        ' A static cursor gives a real RecordCount, which sets the progress bar maximum. Rows without
+        ' a lesson number can join no lesson group, so they are left out.
+        rs.Open("Select Distinct Vak, Klas ,les from TimeTable WHERE  not isnull(Vak) AND  Not isnull(Klas) AND Not isnull(les) ", conImport, ADODB.CursorTypeEnum.adOpenStatic)
 
 
         If Not rs.EOF() Then
@@ -70,8 +71,8 @@ Partial Friend Class frmKoppeling
                     sLesgroepcode = rs.Fields("Klas").Value
                 End If
 
-                ' Les goes into the SQL unquoted, so it has to be numeric and not Null for the
-                ' statement to parse.
+                ' Les goes into the SQL unquoted, so it has to be numeric; the query above leaves out
+                ' Null.
                 conImport.Execute("INSERT INTO tempLesgroepen (vak,klas,Lesgroepcode,lesnr) values( '" & SqlTekst(rs.Fields("Vak").Value) & "','" & SqlTekst(rs.Fields("Klas").Value) & "','" & SqlTekst(sLesgroepcode) & "'," & rs.Fields("Les").Value & ")")
                 rs.MoveNext()
             Loop
@@ -115,9 +116,8 @@ Partial Friend Class frmKoppeling
                 Else
                     Debug.Print("Niet gevonden")
                 End If
-                ' If the last piece was empty, the whole original Klas is used in place of the
-                ' tail.
-                If sKlas <> "" Then
+                ' After a split the tail is the last class; without a tilde the whole Klas is used.
+                If InStr(rs.Fields("Klas").Value, "~") > 0 Then
                     sKlas = sRest
                 Else
                     sKlas = rs.Fields("Klas").Value
@@ -309,6 +309,8 @@ Partial Friend Class frmKoppeling
         Exit Sub
 ' Any runtime error above ends up here, and the user sees only its message.
 FoutTrap:
+        If rs.State = 1 Then rs.Close()
+        If rs2.State = 1 Then rs2.Close()
         rs = Nothing
         rs2 = Nothing
 

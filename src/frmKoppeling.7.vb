@@ -45,8 +45,9 @@ Sub DoVulLegeLesgroepcodesInCourceChoise()
 
                 Dim regeltekstij As String
                 ' Only the first character of Regeltekst1 selects the rule. Rows starting with #
-                ' are skipped here but stay Null, so later steps still fill them.
-                regeltekstij = VB.Left(Trim(rstD.Fields("Regeltekst1").Value), 1)
+                ' are skipped here but stay Null, so later steps still fill them. A Null
+                ' Regeltekst1 reads as "" and matches no rule.
+                regeltekstij = VB.Left(Trim("" & rstD.Fields("Regeltekst1").Value), 1)
 
                 If regeltekstij = "-" Then
                     rstD.Fields("Lesgroepcode").Value = rstD.Fields("Klas").Value
@@ -336,7 +337,10 @@ lEind:
 ' Any error ends the whole pass and shows the message. Rows already written by Update stay
 ' changed, because no transaction is used.
 errorE:
+        If Not rstE Is Nothing AndAlso rstE.State = 1 Then rstE.Close()
+        If Not rstG Is Nothing AndAlso rstG.State = 1 Then rstG.Close()
         rstE = Nothing
+        rstG = Nothing
         algMSG(Err.Description)
 
     End Sub

@@ -108,6 +108,7 @@ Partial Friend Class frmKoppeling
 				pgbAnimation.Value = pgbAnimation.Value + 1
 			Loop 
 			FileClose(1)
+			DoExportToCSV = True
 		Else
 			algMSG("Het bestand (" & sCSV & ") is niet aangemaakt, er zijn geen gegevens geimporteerd.")
 		End If
@@ -155,7 +156,7 @@ modError:
 			DoGetFieldValue = Mid(sLine, iStartPos, iPos - iStartPos)
 			iStartPos = iPos + 1
 		Else
-			DoGetFieldValue = Mid(sLine, iStartPos, Len(sLine) - iStartPos - 1)
+			DoGetFieldValue = Mid(sLine, iStartPos, Len(sLine) - iStartPos + 1)
 			iStartPos = - 1
 		End If
     End Function
@@ -227,6 +228,7 @@ modError:
         X = 5
 
         cat.Tables.Append(tbl)
+        DoAttach = True
         Exit Function
 modError:
         algMSG("fout tijdens koppelen (" & X & ") " & sTabelname & vbCr & Err.Description)

@@ -41,7 +41,7 @@ Friend Class frmOpleidingen
 		sMessage = "Wilt de de afdeling '" & VB6.GetItemString(cboOpleidingen, cboOpleidingen.SelectedIndex) & "' verwijderen uit het instellingen bestand? "
 		
 		If algYESNO(sMessage, True, True) Then
-			WritePrivateProfileString(VB6.GetItemString(cboOpleidingen, cboOpleidingen.SelectedIndex), CStr(0), CStr(0), getDataDir & gsAppINI & ".ini")
+			WritePrivateProfileString(VB6.GetItemString(cboOpleidingen, cboOpleidingen.SelectedIndex), Nothing, Nothing, getDataDir & gsAppINI & ".ini")
 			cboOpleidingen.Items.RemoveAt(cboOpleidingen.SelectedIndex)
 		End If
 	End Sub
@@ -75,7 +75,7 @@ Friend Class frmOpleidingen
         Dim sNew As String
         Dim iCount As Short
 
-        sNew = Me.txtAfdeling.Text
+        sNew = Trim(Me.txtAfdeling.Text)
 
         If sNew = "" Then
             algMSG("Voer de naam in van de afdeling.")

@@ -43,11 +43,19 @@ Public Module Kernel32
         Return value.Length
     End Function
 
-    ''' <summary>Writes the key (Nothing as value removes it); returns non-zero on success.</summary>
+    ''' <summary>Writes the key (Nothing as value removes it, Nothing as key the section); returns non-zero on success.</summary>
     Public Function WritePrivateProfileString(ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpString As String, ByVal lpFileName As String) As Integer
         Try
             Dim lines As List(Of String) = ReadIni(lpFileName)
             Dim header As Integer = FindSection(lines, lpApplicationName)
+            If lpKeyName Is Nothing Then
+                Do While header >= 0 AndAlso header < lines.Count
+                    lines.RemoveAt(header)
+                    If header < lines.Count AndAlso lines(header).Trim().StartsWith("[") Then Exit Do
+                Loop
+                IO.File.WriteAllLines(lpFileName, lines, Ansi)
+                Return 1
+            End If
             If header < 0 Then
                 lines.Add("[" & lpApplicationName & "]")
                 header = lines.Count - 1

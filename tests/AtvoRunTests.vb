@@ -29,6 +29,8 @@ Public Class AtvoRunTests
         Assert.DoesNotContain("gym", log)
         Assert.Contains(Messages, Function(m) m.Contains("Het proces is succesvol uitgevoerd."))
         Assert.NotEqual("", frm.dGetSetting("Bestand_datum4", ""))
+        ' The compacted database keeps the import; a doubled tilde splits into both classes.
+        Assert.Equal({"4A", "4B"}, Rows("SELECT Klas FROM TimeTable WHERE Les = 6 ORDER BY Klas"))
     End Sub
 
     <Fact>
@@ -61,5 +63,24 @@ Public Class AtvoRunTests
         Assert.Contains(Messages, Function(m) m.Contains("Het bestand " & frm.txtCSV(2).Text & " is leeg."))
         Assert.Contains(Messages, Function(m) m.Contains("heeft een ongeldig scheidingsteken."))
         Assert.Empty(Directory.GetFiles(folder, "lesgroepen*"))
+    End Sub
+
+    <Fact>
+    Public Sub DayFileWithoutDatesAndAMissingConversionTableStillGiveTheLogAndItsQuestion()
+        Dim frm As frmKoppeling = MainForm()
+        Dim folder As String = ChooseFiles(frm)
+        Dim dayFile As String = Path.Combine(folder, "timetable.txt")
+        File.WriteAllText(dayFile, File.ReadAllText(dayFile).Replace("2024,3,4", ",,"))
+        frm.dSaveSetting("Conversietabel-lokalen", Path.Combine(folder, "ontbreekt.txt"))
+        Messages.Clear()
+        Try
+            frm.cmdStart.PerformClick()
+        Finally
+            frm.dSaveSetting("Conversietabel-lokalen", "")
+        End Try
+
+        Assert.Contains("Vak niet gevonden in leering_vak", File.ReadAllText(Path.Combine(DataFolder, "Foutverslag.log")))
+        Assert.Contains(Messages, Function(m) m.Contains("Er zijn fouten geconstateerd"))
+        Assert.DoesNotContain(Messages, Function(m) m.Contains("ontbreekt.txt"))
     End Sub
 End Class

@@ -24,6 +24,7 @@ Public Class MagisterRunTests
                       """20240304"",2,""4A"",""PIE"",""wi"",""101"",2,""4A"",""""", """20240304"",2,""4A"",""PIE"",""wi"",""102"",2,""4A"",""""",
                       """20240304"",3,""4B"",""KOK"",""gs"",""103"",3,""4B"","""""},
                      Lines(Path.Combine(folder, "dagrooster 04-03.csv")))
+        Assert.Equal({"4A", "4B"}, Rows("SELECT Klas FROM TimeTable WHERE Les = 5 ORDER BY Klas"))
     End Sub
 
     <Fact>

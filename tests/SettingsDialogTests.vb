@@ -29,6 +29,39 @@ Public Class SettingsDialogTests
     End Sub
 
     <Fact>
+    Public Sub EditedRoomRowIsWrittenWhenItsBoxIsLeft()
+        Dim frm As frmKoppeling = MainForm()
+        Dim table As String = Path.Combine(CopyData("atvo"), "lokalen.txt")
+        File.WriteAllText(table, "999,101" & vbCrLf)
+        frm.dSaveSetting("Conversietabel-lokalen", table)
+        Dim overwrite As Action(Of Form) = Nothing
+        overwrite = Sub(f)
+                        If f.GetType().Name <> "MessageBoxForm" Then
+                            Dialog = overwrite
+                        Else
+                            f.Controls.OfType(Of Button).Single(Function(b) b.Text = "OK").PerformClick()
+                        End If
+                    End Sub
+        Dialog = Sub(f)
+                     Dim settings As frmInstellingen = f
+                     settings.lstConversie.Focus()
+                     settings.lstConversie.SelectedIndex = 0
+                     settings.txtLokaal(1).Focus()
+                     settings.txtLokaal(1).Text = "102"
+                     settings.cmdOk.Focus()
+                     Dialog = overwrite
+                     settings.BeginInvoke(New MethodInvoker(AddressOf settings.cmdOk.PerformClick))
+                 End Sub
+        Try
+            frm.cmdInstellingen.PerformClick()
+        Finally
+            frm.dSaveSetting("Conversietabel-lokalen", "")
+        End Try
+
+        Assert.Equal("999,102", File.ReadAllLines(table)(0))
+    End Sub
+
+    <Fact>
     Public Sub ClosingSavesTheFormsSettingsForTheNextStart()
         MainForm().txtCSV(1).Text = "opleidingen.csv"
         MainForm().chkImporteer(1).CheckState = CheckState.Unchecked
@@ -66,6 +99,23 @@ Public Class SettingsDialogTests
             giOpleiding = department
             gsOpleiding = name
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub RemovingADepartmentDropsItsSection()
+        MainForm()
+        secIniSetStr("Bouw", "Bestand0", "raamwerk.csv", True)
+        Dim frmOpl As New frmOpleidingen
+        frmOpl.cboOpleidingen.Items.AddRange({"Standaard", "Bouw"})
+        frmOpl.cboOpleidingen.SelectedIndex = 1
+        frmOpl.Show()
+        Dialog = Sub(box) box.Controls.OfType(Of Button).Single(Function(b) b.Text = "OK").PerformClick()
+
+        frmOpl.cmdRemove.PerformClick()
+        frmOpl.Close()
+
+        Assert.Equal({"Standaard"}, frmOpl.cboOpleidingen.Items.Cast(Of String)())
+        Assert.DoesNotContain("[Bouw]", File.ReadAllText(Path.Combine(DataFolder, "UNTISkoppelingAtvo.ini")))
     End Sub
 
     <Fact>

@@ -18,4 +18,26 @@ Public Class StartTests
         Assert.Equal(Today, frm.DateTimePicker1.Value.Date)
         Assert.Equal(Today, frm.DateTimePicker2.Value.Date)
     End Sub
+
+    <Fact>
+    Public Sub StartEndsWhenTheProgramsDatabaseIsMissing()
+        Dim database As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "UNTISkoppeling.mdb")
+        File.Move(database, database & ".weg")
+        Try
+            Assert.Equal(0, UnattendedTests.StartWith("", "CommandLineNoDatabase"))
+        Finally
+            File.Move(database & ".weg", database)
+        End Try
+    End Sub
+End Class
+
+''' <summary>Started without the program's database, though the work folder has one.</summary>
+Public Class CommandLineNoDatabase
+    <Fact>
+    Public Sub TheStartEndsAtItsMessage()
+        Directory.CreateDirectory(DataFolder)
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "UNTISkoppeling.mdb.weg"), Path.Combine(DataFolder, "UNTISkoppeling.mdb"))
+        MainForm()
+        Assert.True(False, "The start went on without the program's database.")
+    End Sub
 End Class

@@ -1,6 +1,6 @@
 Public Class UnattendedTests
     ''' <summary>Runs the tests of one CommandLine class in a new process started with the given command line.</summary>
-    Private Shared Function StartWith(ByVal commandLine As String, ByVal testClass As String) As Integer
+    Friend Shared Function StartWith(ByVal commandLine As String, ByVal testClass As String) As Integer
         Dim start As New ProcessStartInfo("mono", """" & Reflection.Assembly.GetEntryAssembly().Location & """ " & commandLine) With {.UseShellExecute = False}
         start.EnvironmentVariables("UNTIS_TEST_CLASS") = testClass
         Using p As Process = Process.Start(start)
