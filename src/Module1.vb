@@ -165,18 +165,17 @@ Module Module1
         ' the No or Cancel path.
         If Not gbAuto Then
             iTmp = MsgBox(sMessage, IIf(bOkCancel, MsgBoxStyle.OkCancel, MsgBoxStyle.YesNo) + IIf(bDefSecondButton, MsgBoxStyle.DefaultButton2, MsgBoxStyle.OkOnly), My.Application.Info.Title)
-            ' In MsgBoxResult, 1 is OK and 6 is Yes.
-            If iTmp = 1 Or iTmp = 6 Then algYESNO = True
+            If iTmp = MsgBoxResult.Ok Or iTmp = MsgBoxResult.Yes Then algYESNO = True
         End If
     End Function
     Public Function algYESNOCancel(ByRef bCancel As Boolean, ByRef sMessage As String, Optional ByRef bDefSecondButton As Boolean = False) As Boolean
         Dim iTmp As Short
         ' This dialog is shown even when gbAuto is set.
         iTmp = MsgBox(sMessage, MsgBoxStyle.YesNoCancel + IIf(bDefSecondButton, MsgBoxStyle.DefaultButton2, MsgBoxStyle.OkOnly), My.Application.Info.Title)
-        If iTmp = 6 Then algYESNOCancel = True
-        ' 2 is Cancel. bCancel is only ever set to True, so the caller must start it at False.
+        If iTmp = MsgBoxResult.Yes Then algYESNOCancel = True
+        ' bCancel is only ever set to True, so the caller must start it at False.
         ' Both No and Cancel return False.
-        If iTmp = 2 Then bCancel = True
+        If iTmp = MsgBoxResult.Cancel Then bCancel = True
     End Function
     ''' <summary>
     ''' Haalt een instelling op uit het ini-bestand of uit de registry

@@ -136,7 +136,7 @@ ERR_ORGANISATION:
         pgbAnimation.Visible = False
         lblComment.Text = ""
         algMSG(Err.Description)
-        If Not rs Is Nothing AndAlso rs.State = 1 Then rs.Close()
+        If Not rs Is Nothing AndAlso rs.State = ADODB.ObjectStateEnum.adStateOpen Then rs.Close()
         rs = Nothing
     End Sub
     Public Sub DoFoutcodes()

@@ -113,7 +113,7 @@ Partial Friend Class frmKoppeling
 			algMSG("Het bestand (" & sCSV & ") is niet aangemaakt, er zijn geen gegevens geimporteerd.")
 		End If
 	
-		If rs.State = 1 Then rs.Close()
+		If rs.State = ADODB.ObjectStateEnum.adStateOpen Then rs.Close()
 		rs = Nothing
 		pgbAnimation.Value = 0
         pgbAnimation.Visible = False
@@ -136,7 +136,7 @@ modError:
         rs.MaxRecords = 1
         rs.Open("Select * from " & sTable, conImport, ADODB.CursorTypeEnum.adOpenStatic)
 
-        If rs.State = 1 Then rs.Close()
+        If rs.State = ADODB.ObjectStateEnum.adStateOpen Then rs.Close()
         rs = Nothing
         ' This is reached only when the query opened; any error returns False.
         IsTable = True

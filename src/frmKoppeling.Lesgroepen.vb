@@ -78,7 +78,7 @@ Partial Friend Class frmKoppeling
             Loop
         End If
         ' The same recordset object is reopened below, so it is closed first.
-        If rs.State = 1 Then rs.Close()
+        If rs.State = ADODB.ObjectStateEnum.adStateOpen Then rs.Close()
 
         'Lesgroepcode toekennen aan Klas,vak en lesnr
         'Klas met ~   ===> Nieuw record met losse klassen
@@ -127,7 +127,7 @@ Partial Friend Class frmKoppeling
                 End If
                 ' rs2 is reused on each pass, and Open on an open recordset fails, so it is closed
                 ' first.
-                If rs2.State = 1 Then rs2.Close()
+                If rs2.State = ADODB.ObjectStateEnum.adStateOpen Then rs2.Close()
                 ' The lookup uses the last class of the list, but the text is stored on the
                 ' original tilde row, found by Id.
                 rs2.Open("SELECT Regeltekst1 FROM tempLesson WHERE Lesnr=" & rs.Fields("Lesnr").Value & " AND Klas='" & SqlTekst(sKlas) & "' AND Vak='" & SqlTekst(rs.Fields("Vak").Value) & "'", conImport, ADODB.CursorTypeEnum.adOpenStatic)
@@ -159,7 +159,7 @@ Partial Friend Class frmKoppeling
         ' Overwrites any text copied above wherever Lesson has a non-Null Regeltekst1.
         conImport.Execute("UPDATE templesgroepen INNER JOIN Lesson ON (templesgroepen.Lesnr = Lesson.Lesnr) AND (templesgroepen.Klas = Lesson.Klas) AND (templesgroepen.Vak = Lesson.Vak) SET templesgroepen.Regeltekst1 = [Lesson].[Regeltekst1] WHERE (((Lesson.Regeltekst1) Is Not Null))")
 
-        If rs.State = 1 Then rs.Close()
+        If rs.State = ADODB.ObjectStateEnum.adStateOpen Then rs.Close()
 
         'Lesgroepen adhv tabel lesson met regeltekst1
         rs.Open("SELECT Regeltekst1, Klas,Vak,Lesgroepcode FROM tempLesgroepen", conImport, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockPessimistic)
@@ -219,7 +219,7 @@ Partial Friend Class frmKoppeling
 
         End If
 
-        If rs.State = 1 Then rs.Close()
+        If rs.State = ADODB.ObjectStateEnum.adStateOpen Then rs.Close()
 
         'Lesgroepen bepalen adh infobijlage UNTIS
         'Enkel met bepalen lesgroepen adh docent en klas
@@ -298,8 +298,8 @@ Partial Friend Class frmKoppeling
             conImport.Execute("UPDATE CourseChoice INNER JOIN tempLesgroepen ON (CourseChoice.Lesnr = tempLesgroepen.Lesnr) AND(CourseChoice.Vak = tempLesgroepen.Vak) AND (CourseChoice.Klas = tempLesgroepen.Klas) SET CourseChoice.Lesgroepcode = [tempLesgroepen].[lesgroepcode] ")
 
         End If
-        If rs.State = 1 Then rs.Close()
-        If rs2.State = 1 Then rs2.Close()
+        If rs.State = ADODB.ObjectStateEnum.adStateOpen Then rs.Close()
+        If rs2.State = ADODB.ObjectStateEnum.adStateOpen Then rs2.Close()
 
         rs = Nothing
         rs2 = Nothing
@@ -309,8 +309,8 @@ Partial Friend Class frmKoppeling
         Exit Sub
 ' Any runtime error above ends up here, and the user sees only its message.
 FoutTrap:
-        If rs.State = 1 Then rs.Close()
-        If rs2.State = 1 Then rs2.Close()
+        If rs.State = ADODB.ObjectStateEnum.adStateOpen Then rs.Close()
+        If rs2.State = ADODB.ObjectStateEnum.adStateOpen Then rs2.Close()
         rs = Nothing
         rs2 = Nothing
 

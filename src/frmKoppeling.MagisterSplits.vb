@@ -63,8 +63,8 @@ Partial Friend Class frmKoppeling
         End If
         ' Runs only after all split rows are added. Those rows hold no tilde, so they are kept.
         conImport.Execute("DELETE * FROM TimetableBasic WHERE Lokaal like '%~%'")
-        If rst.State = 1 Then rst.Close()
-        If rstNew.State = 1 Then rstNew.Close()
+        If rst.State = ADODB.ObjectStateEnum.adStateOpen Then rst.Close()
+        If rstNew.State = ADODB.ObjectStateEnum.adStateOpen Then rstNew.Close()
         rst = Nothing
         rstNew = Nothing
     End Sub
@@ -138,7 +138,7 @@ Partial Friend Class frmKoppeling
                 rst.MoveNext()
             End While
         End If
-        If rst.State = 1 Then rst.Close()
+        If rst.State = ADODB.ObjectStateEnum.adStateOpen Then rst.Close()
         ' The join repeats the earlier query. New rows carry a Klas without a tilde, so this now
         ' matches only the original combined rows.
         rst.Open(strSQl, conImport, ADODB.CursorTypeEnum.adOpenDynamic)
@@ -152,10 +152,10 @@ Partial Friend Class frmKoppeling
             cmdDelete.Execute(, New Object() {rst.Fields(0).Value})
             rst.MoveNext()
         End While
-        If rst.State = 1 Then rst.Close()
+        If rst.State = ADODB.ObjectStateEnum.adStateOpen Then rst.Close()
         rst = Nothing
 
-        If rstNew.State = 1 Then rstNew.Close()
+        If rstNew.State = ADODB.ObjectStateEnum.adStateOpen Then rstNew.Close()
         rstNew = Nothing
     End Sub
 #End Region

@@ -105,7 +105,7 @@ Partial Friend Class frmKoppeling
         DoSaveSettings()
 
         If conImport Is Nothing = False Then
-            If conImport.State = 1 Then
+            If conImport.State = ADODB.ObjectStateEnum.adStateOpen Then
                 conImport.Close()
             End If
             conImport = Nothing
@@ -336,7 +336,7 @@ ErrorHandler:
             dGetSetting = sDefault
         End If
 
-        If recSrc.State = 1 Then recSrc.Close()
+        If recSrc.State = ADODB.ObjectStateEnum.adStateOpen Then recSrc.Close()
         recSrc = Nothing
 
         Exit Function
@@ -358,7 +358,7 @@ ErrorHandler:
             Exit Sub
         End If
 
-        If conImport.State = 0 Then Exit Sub
+        If conImport.State = ADODB.ObjectStateEnum.adStateClosed Then Exit Sub
 
 
         If giOpleiding > 0 And gsOpleiding <> "" Then
@@ -383,7 +383,7 @@ ErrorHandler:
                 recSrc.Update()
             End If
 
-            If recSrc.State = 1 Then recSrc.Close()
+            If recSrc.State = ADODB.ObjectStateEnum.adStateOpen Then recSrc.Close()
             recSrc = Nothing
         End If
 
@@ -408,7 +408,7 @@ ErrorHandler:
         ' The connection must be closed before compacting, because the compact needs the file to
         ' itself. Without an open connection nothing is done.
         If Not conImport Is Nothing Then
-            If conImport.State = 1 Then
+            If conImport.State = ADODB.ObjectStateEnum.adStateOpen Then
                 conSource = "Data Source=" & gsDatabase & ";Jet OLEDB:Database Password=<database-password>"
                 conImport.Close()
             Else

@@ -86,8 +86,8 @@ Sub DoVulLegeLesgroepcodesInCourceChoise()
 
         End If
 
-        ' State 1 means open. The Recordset must be closed before it is reopened at 106.
-        If rstD.State = 1 Then rstD.Close()
+        ' The Recordset must be closed before it is reopened below.
+        If rstD.State = ADODB.ObjectStateEnum.adStateOpen Then rstD.Close()
 
         '--- nu de leslgroepcode voor de rest bepalen, de toewijzing voor de splitsing van de lessen: ---
         Dim sqlD As String
@@ -111,8 +111,8 @@ Sub DoVulLegeLesgroepcodesInCourceChoise()
         sqlD = "SELECT DISTINCT CourseChoice.Lesnr, CourseChoice.Vak, CourseChoice.Klas, CourseChoice.Lesgroepcode "
         sqlD = sqlD & " From CourseChoice Where (((CourseChoice.Lesgroepcode) Is Null)) ORDER BY CourseChoice.Lesnr, CourseChoice.Vak, CourseChoice.Klas"
 
-        ' A lock type of -1 leaves the lock unspecified. This pass only reads.
-        rstD.Open(sqlD, conImport, CursorTypeEnum.adOpenStatic, -1)
+        ' This pass only reads, so the lock is left unspecified.
+        rstD.Open(sqlD, conImport, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockUnspecified)
 
         Do Until rstD.EOF
             ' Rows are sorted by Lesnr, Vak, Klas, so a second row with the same Lesnr and Vak
@@ -189,7 +189,7 @@ Sub DoVulLegeLesgroepcodesInCourceChoise()
         End If
 
         If boolClusteraanduidingE = True Then
-            If rstE.State = 1 Then rstE.Close()
+            If rstE.State = ADODB.ObjectStateEnum.adStateOpen Then rstE.Close()
             sqlE = "SELECT CourseChoice.* FROM CourseChoice Order By Vak"
             rstE.Open(sqlE, conImport, CursorTypeEnum.adOpenKeyset, LockTypeEnum.adLockPessimistic)
             lblComment.Text = "Bepalen vakcodeID (clusteraanduiding verwijderen)"
@@ -214,7 +214,7 @@ Sub DoVulLegeLesgroepcodesInCourceChoise()
         End If
 
         vakE = ""
-        If rstE.State = 1 Then rstE.Close()
+        If rstE.State = ADODB.ObjectStateEnum.adStateOpen Then rstE.Close()
         lblComment.Text = "Bepalen vakcodeID"
         ' DoEvents lets the label and progress bar repaint before the long update that follows.
         System.Windows.Forms.Application.DoEvents()
@@ -287,10 +287,10 @@ Sub DoVulLegeLesgroepcodesInCourceChoise()
                         ' example, KenwA is tried, then Kenw, then Ken. With the underscore option
                         ' set, only the exact code is tried.
                         Do Until boolControleE
-                            If rstG.State = 1 Then rstG.Close()
+                            If rstG.State = ADODB.ObjectStateEnum.adStateOpen Then rstG.Close()
                             ' Persoonsnummer is inserted unquoted, so Leerlingafk must hold a
                             ' number.
-                            rstG.Open("Select * from Leerling_vak WHERE Persoonsnummer = " & sqlF & " AND Vakcode ='" & Replace(vak2E, "'", "''") & "'", conImport, CursorTypeEnum.adOpenStatic, -1)
+                            rstG.Open("Select * from Leerling_vak WHERE Persoonsnummer = " & sqlF & " AND Vakcode ='" & Replace(vak2E, "'", "''") & "'", conImport, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockUnspecified)
                             If rstG.EOF Or rstG.BOF Then
                                 If boolClusteraanduidingE Then Exit Do
                                 'afsnijdne: Abijaardenlijke verbetering: vb weesuurwerk -> bottom-up: weesuurwerkHWft -> weesuurwerkHW
@@ -325,9 +325,9 @@ lEind:
             End If
         End If
 
-        If rstE.State = 1 Then rstE.Close()
+        If rstE.State = ADODB.ObjectStateEnum.adStateOpen Then rstE.Close()
         rstE = Nothing
-        If rstG.State = 1 Then rstG.Close()
+        If rstG.State = ADODB.ObjectStateEnum.adStateOpen Then rstG.Close()
         rstG = Nothing  ' evt alleen maar sluiten.
 
         pgb.Value = 0
@@ -337,8 +337,8 @@ lEind:
 ' Any error ends the whole pass and shows the message. Rows already written by Update stay
 ' changed, because no transaction is used.
 errorE:
-        If Not rstE Is Nothing AndAlso rstE.State = 1 Then rstE.Close()
-        If Not rstG Is Nothing AndAlso rstG.State = 1 Then rstG.Close()
+        If Not rstE Is Nothing AndAlso rstE.State = ADODB.ObjectStateEnum.adStateOpen Then rstE.Close()
+        If Not rstG Is Nothing AndAlso rstG.State = ADODB.ObjectStateEnum.adStateOpen Then rstG.Close()
         rstE = Nothing
         rstG = Nothing
         algMSG(Err.Description)
@@ -378,7 +378,7 @@ errorE:
 
         ' clusteraanduiding verwijderen bij de vakken
         If booDClusteraanduiding = True Then
-            If rstE.State = 1 Then rstE.Close()
+            If rstE.State = ADODB.ObjectStateEnum.adStateOpen Then rstE.Close()
             sqlE = "SELECT tempLesgroepen.* FROM tempLesgroepen Order By Vak"
             rstE.Open(sqlE, conImport, CursorTypeEnum.adOpenKeyset, LockTypeEnum.adLockPessimistic)
             lblComment.Text = "Bepalen vakcodeID in tempLesgroepen (clusteraanduiding verwijderen)"
@@ -401,7 +401,7 @@ errorE:
         End If
         vak2E = ""
         vak2ijE = ""
-        If rstE.State = 1 Then rstE.Close()
+        If rstE.State = ADODB.ObjectStateEnum.adStateOpen Then rstE.Close()
         pgb.Value = 0
         lblComment.Refresh()
         System.Windows.Forms.Application.DoEvents()
@@ -444,10 +444,10 @@ errorE:
                         boolControleE = False
                         If vakE <> "" Then
                             Do Until boolControleE
-                                If rstE.State = 1 Then rstE.Close()
+                                If rstE.State = ADODB.ObjectStateEnum.adStateOpen Then rstE.Close()
                                 ' Trimming here goes down to a single character, and the lookup is
                                 ' by Vakcode only, without a student number.
-                                rstE.Open("Select * from tempVakcodeIDs WHERE  Vakcode ='" & Replace(vakE, "'", "''") & "'", conImport, CursorTypeEnum.adOpenStatic, -1)
+                                rstE.Open("Select * from tempVakcodeIDs WHERE  Vakcode ='" & Replace(vakE, "'", "''") & "'", conImport, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockUnspecified)
                                 If rstE.EOF Or rstE.BOF Then
                                     'afsnijdne: Abijaardenlijke verbetering: vb weesuurwerk -> bottom-up: weesuurwerkHWft -> weesuurwerkHW
                                     vakE = VB.Left(vakE, Len(vakE) - 1)
@@ -471,9 +471,9 @@ errorE:
             End If
         End If
 
-        If rstE.State = 1 Then rstE.Close()
+        If rstE.State = ADODB.ObjectStateEnum.adStateOpen Then rstE.Close()
         rstE = Nothing
-        If rstG.State = 1 Then rstG.Close()
+        If rstG.State = ADODB.ObjectStateEnum.adStateOpen Then rstG.Close()
         rstG = Nothing
 
         pgb.Value = 0
@@ -488,7 +488,7 @@ errorE:
     End Sub
 
     ''' <summary>
-    ''' Turns one field into a CSV value. Type 202 (adVarWChar) is quoted even when it holds digits,
+    ''' Turns one field into a CSV value. Text (adVarWChar) is quoted even when it holds digits,
     ''' except for Leseenheid. Other numeric values are bare, dates become YYYY-MM-DD, and anything
     ''' else is quoted.
     ''' </summary>
@@ -503,14 +503,14 @@ errorE:
 
             ' An empty value gives nothing, or "" only for text fields when bQuetesForEmptyString
             ' is set.
-            If bQuetesForEmptyString And fld.Type = 202 Then
+            If bQuetesForEmptyString And fld.Type = ADODB.DataTypeEnum.adVarWChar Then
                 Return """"""
             Else
                 Return ""
             End If
         End If
 
-        If fld.Type = 202 Then ' text velden: adLONGVARCAR? (201), wchar? = 130?; adVARWCHAR (202)
+        If fld.Type = ADODB.DataTypeEnum.adVarWChar Then ' text velden: adLONGVARCAR? (201), wchar? = 130?; adVARWCHAR (202)
             If fld.Name <> "Leseenheid" Then
                 Return Chr(34) & fld.Value & Chr(34)
             Else
