@@ -133,7 +133,7 @@ ErrorHandler:
             If bExists Then
                 ' The folder of the file in txtCSV(4) becomes the default location of the
                 ' conversion table. getDataDir is used when that file is not found.
-                sConversieFile = CStr(VB.Left(sConversieFile, Len(sConversieFile) - Len(Dir(sConversieFile)) - 1))
+                sConversieFile = VB.Left(sConversieFile, Len(sConversieFile) - Len(Dir(sConversieFile)) - 1)
             Else
                 sConversieFile = getDataDir()
             End If
@@ -189,7 +189,7 @@ ErrorHandler:
                 asValue = "" & objResultaatFile.ReadLine
                 ' The file separates old and new code with a comma, but list rows use a tab.
                 ' DoSaveList turns the tab back into a comma.
-                lstConversie.Items.Add(GetFirstItem(asValue, CStr(",")) & vbTab & GetSecondItem(asValue, CStr(",")))
+                lstConversie.Items.Add(GetFirstItem(asValue, ",") & vbTab & GetSecondItem(asValue, ","))
             Loop
 
             ' file afsluiten en pointers wissen
@@ -356,7 +356,6 @@ ErrorHandler:
         ' Gebruikte: backcolor
         '            white
         '            red
-        Dim Cancel As Boolean = eventArgs.Cancel
         If bFileChanged Then
             If Dir(txtConversieFile.Text) <> "" Then
                 txtConversieFile.BackColor = System.Drawing.Color.White
@@ -365,7 +364,6 @@ ErrorHandler:
                 txtConversieFile.BackColor = System.Drawing.Color.Red
             End If
         End If
-        eventArgs.Cancel = Cancel
     End Sub
 
     Private Sub txtLokaal_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles txtLokaal.Validating
@@ -373,18 +371,12 @@ ErrorHandler:
         ' Input: Index --> index txt rubriek
         ' Gebruikte: lstConversie
         '           listindex
-        Dim Cancel As Boolean = eventArgs.Cancel
-        Dim sender As System.Windows.Forms.TextBox = eventSender
-        Dim Index As Short = txtLokaal.GetIndex(sender)
-
         If lstConversie.SelectedIndex = -1 Then GanaarlegeRegel()
         ' Either box rewrites the whole selected row from both boxes, joined by a tab. When
         ' nothing is selected, a blank row is selected or added first. A row that differs from the
         ' boxes counts as an edit.
         If Compatibility.VB6.GetItemString(lstConversie, lstConversie.SelectedIndex) <> txtLokaal(0).Text & vbTab & txtLokaal(1).Text Then bListChanged = True
         Compatibility.VB6.SetItemString(lstConversie, lstConversie.SelectedIndex, txtLokaal(0).Text & vbTab & txtLokaal(1).Text)
-
-        eventArgs.Cancel = Cancel
     End Sub
 
 

@@ -10,11 +10,10 @@ Partial Friend Class frmKoppeling
     Private Function DoExportToCSV(ByRef sTable As String, ByRef sCSV As String, Optional ByRef bQuetesForEmptyString As Boolean = False, Optional ByRef sOrderBy As String = "", Optional ByRef bFirstFieldNoQuotes As Boolean = False) As Boolean
 		On Error GoTo modError
 		
-		Dim sGrep As String = ""
-		Dim sGrepKlas As String = sGrep & dGetSetting("VAR-VERVANGEN0", "", Nothing)
-		Dim sGrepDocent As String = sGrep & dGetSetting("VAR-VERVANGEN1", "", Nothing)
-		Dim sGrepVak As String = sGrep & dGetSetting("VAR-VERVANGEN2", "", Nothing)
-		Dim sGrepLokaal As String = sGrep & dGetSetting("VAR-VERVANGEN3", "", Nothing)
+		Dim sGrepKlas As String = dGetSetting("VAR-VERVANGEN0", "", Nothing)
+		Dim sGrepDocent As String = dGetSetting("VAR-VERVANGEN1", "", Nothing)
+		Dim sGrepVak As String = dGetSetting("VAR-VERVANGEN2", "", Nothing)
+		Dim sGrepLokaal As String = dGetSetting("VAR-VERVANGEN3", "", Nothing)
 		
 		'Bepaald of een regel wel/niet geconverteerd moet worden
 		' Eerste, laatste teken is een komma, dan beperking in grep op het begin, eind

@@ -32,7 +32,6 @@ Partial Friend Class frmKoppeling
         Dim sVak As String
         Dim sKlas As String
         Dim suur As String
-        Dim s As String
         Dim sDocent As String
         Dim sToevoeging As String
         Dim sLesnr As String
@@ -227,7 +226,6 @@ Partial Friend Class frmKoppeling
         sVak = ""
         sKlas = ""
         sDocent = ""
-        s = ""
 
         ' Cleared so codes from an earlier run cannot reach the update below.
         conImport.Execute("UPDATE Lesson SET Lesson.regeltekst_2 = Null")

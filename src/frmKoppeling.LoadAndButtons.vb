@@ -49,8 +49,8 @@ Partial Friend Class frmKoppeling
     Private Sub cmdLog_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdLog.Click
         Dim Resultaat As Integer
         ' Notepad is started only when a log path is set and the file exists.
-        If Not sLogPath = Mid("", 1, 0) Then
-            If Not Dir(sLogPath) = Mid("", 1, 0) Then
+        If Not sLogPath = "" Then
+            If Not Dir(sLogPath) = "" Then
                 Resultaat = VB.Shell("Notepad.exe """ & sLogPath & """", AppWinStyle.NormalFocus)
                 If Resultaat = 0 Then
                 End If
@@ -153,7 +153,7 @@ ErrorHandler:
         ' Counts consecutive OPLEIDINGn keys from 1 and stops at the first empty one, so a gap
         ' hides every later group. OPLEIDING1..3 set and OPLEIDING4 empty gives 3; OPLEIDING1
         ' empty gives 0.
-        Do While secIniGetStr("ALGEMEEN", "OPLEIDING" & iOpleiding, "", True, "") <> Mid("", 1, 0)
+        Do While secIniGetStr("ALGEMEEN", "OPLEIDING" & iOpleiding, "", True, "") <> ""
             GetLastOpleiding = iOpleiding
             iOpleiding = iOpleiding + 1
         Loop
@@ -230,7 +230,7 @@ ErrorHandler:
 
         ' DoLayOut sets gsAppINI, so it must run before any of the INI paths below are built.
         DoLayOut()
-        If Dir(getDataDir() & gsAppINI & ".ini") = Mid("", 1, 0) Then
+        If Dir(getDataDir() & gsAppINI & ".ini") = "" Then
             ' On first run this creates the INI with a timestamp and one group, "Standaard", as
             ' OPLEIDING1, so GetOpleiding always finds at least one group.
             Resultaat = WritePrivateProfileString("ALGEMEEN", "aanmaak ini-file", Now, getDataDir() & gsAppINI & ".ini")
@@ -241,7 +241,7 @@ ErrorHandler:
             End If
         End If
         
-        If Not Dir(getDataDir() & gsAppINI & ".ini") = Mid("", 1, 0) Then
+        If Not Dir(getDataDir() & gsAppINI & ".ini") = "" Then
             chkAutomatischUitvoeren.CheckState = Val(secIniGetStr("ALGEMEEN", "Automatisch-uitvoeren", "0", True, "")) ' 0 = Unchecked
         Else
             chkAutomatischUitvoeren.Enabled = False

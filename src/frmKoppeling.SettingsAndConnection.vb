@@ -96,10 +96,6 @@ Partial Friend Class frmKoppeling
     End Function
 
     Private Sub frmKoppeling_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Cancel is read and written back unchanged, so closing is never stopped here.
-        Dim Cancel As Boolean = eventArgs.Cancel
-        Dim UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason
-
         ' Must run before the connection is closed, because dSaveSetting exits without saving when
         ' conImport is Nothing or closed.
         DoSaveSettings()
@@ -110,8 +106,6 @@ Partial Friend Class frmKoppeling
             End If
             conImport = Nothing
         End If
-
-        eventArgs.Cancel = Cancel
     End Sub
 
     Private Sub tmr_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles tmr.Tick
@@ -183,8 +177,6 @@ Partial Friend Class frmKoppeling
     End Sub
 
     Private Sub txtCSV_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtCSV.TextChanged
-        Dim Index As Short = txtCSV.GetIndex(eventSender)
-
         If Not bInreposition Then
             bChanged = True
         End If

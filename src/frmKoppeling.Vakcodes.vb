@@ -105,7 +105,7 @@ Sub DoVulLegeLesgroepcodesInCourceChoise()
         regelTekst2D = ""
 
         ' regeltekst_2 is scratch space for the split-lesson codes. Clearing it first keeps values
-        ' from an earlier run out of the join at 127.
+        ' from an earlier run out of the join below.
         conImport.Execute("UPDATE Lesson SET Lesson.regeltekst_2 = Null")
         ' de velden zijn naast regeltekst1 en regeltekst2 voor deze sql gebruikt: lesson.regeltekst_2
         sqlD = "SELECT DISTINCT CourseChoice.Lesnr, CourseChoice.Vak, CourseChoice.Klas, CourseChoice.Lesgroepcode "
@@ -128,7 +128,7 @@ Sub DoVulLegeLesgroepcodesInCourceChoise()
                     sqlD = "UPDATE Lesson SET Lesson.regeltekst_2 = '" & Replace(regelTekst2D, "'", "''") & "' WHERE Lesnr = " & lesnrIjD & " AND Vak='" & Replace(vakD, "'", "''") & "'"
                     conImport.Execute(sqlD)
                     ' Stops the same Lesnr and Vak group from being written again for its third or
-                    ' later class. The flag resets at 118 as soon as the pair changes.
+                    ' later class. The flag resets as soon as the pair changes.
                     boolControleD = True
                 End If
             Else
@@ -142,7 +142,7 @@ Sub DoVulLegeLesgroepcodesInCourceChoise()
         Loop
 
         ' Copies the split-lesson code only to rows that are still Null. Lessons taught to one
-        ' class keep Null here and get their Klas at 131.
+        ' class keep Null here and get their Klas in the next update.
         sqlD = "UPDATE Lesson INNER JOIN CourseChoice ON (Lesson.Vak = CourseChoice.Vak) AND (Lesson.Lesnr = CourseChoice.Lesnr) SET CourseChoice.Lesgroepcode = [lesson].[regeltekst_2] WHERE (((Lesson.regeltekst_2) Is Not Null) AND ((CourseChoice.Lesgroepcode) Is Null))"
         conImport.Execute(sqlD)
 
@@ -199,7 +199,7 @@ Sub DoVulLegeLesgroepcodesInCourceChoise()
             vakE = ""
             Do Until rstE.EOF
                 ' vul een vakcode zonder clusteraanduiding
-                If "" & vak2E <> "" & rstE.Fields("Vak").Value Then
+                If vak2E <> "" & rstE.Fields("Vak").Value Then
                     vakE = "" & rstE.Fields("Vak").Value
                     clusteraanduiding = InStr(vakE, "_")
                     If clusteraanduiding > 0 Then vakE = VB.Left(vakE, clusteraanduiding - 1)
@@ -297,7 +297,7 @@ Sub DoVulLegeLesgroepcodesInCourceChoise()
                                 vak2E = VB.Left(vak2E, Len(vak2E) - 1)
                                 ' er is vak2 is een lengte van 6 posities
                                 '  Zie dit: Vak_ID
-                                If Len(vak2E) < "2" Then Exit Do
+                                If Len(vak2E) < 2 Then Exit Do
                             Else
                                 boolControleE = True
                             End If

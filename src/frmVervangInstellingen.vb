@@ -35,9 +35,9 @@ Friend Class frmVervangInstellingen
 		Next i
 		
 		'Exporteeroptie van onvolledige lessen
-		chkExporteerOnvolledigeLessen.CheckState = CShort(frmKoppeling.dGetSetting("EXPORTEER-ONVOLLEDIGE-LESSEN", CStr(0), Nothing))
+		chkExporteerOnvolledigeLessen.CheckState = CShort(frmKoppeling.dGetSetting("EXPORTEER-ONVOLLEDIGE-LESSEN", "0", Nothing))
         'Lesgroepcode standaard op de plaats van Klas exporteren
-        chkLesgroepCodeOpKlas.CheckState = CShort(frmKoppeling.dGetSetting("EXPORTEER-LESGROEPCODE-IPV-KLAS", CStr(0), Nothing))
+        chkLesgroepCodeOpKlas.CheckState = CShort(frmKoppeling.dGetSetting("EXPORTEER-LESGROEPCODE-IPV-KLAS", "0", Nothing))
     End Sub
 	
 	Private Function DoSaveSettings() As Boolean
@@ -49,7 +49,7 @@ Friend Class frmVervangInstellingen
 		For j = 0 To (txtVars.Count - 1)
 			' Each box is saved as one raw string; its comma-separated values are not split or
 			' checked here.
-			frmKoppeling.dSaveSetting("VAR-VERVANGEN" & j, CStr(txtVars(j).Text))
+			frmKoppeling.dSaveSetting("VAR-VERVANGEN" & j, txtVars(j).Text)
 		Next j
 		' CheckState is saved as its number (0, 1 or 2) and read back with CShort.
 		frmKoppeling.dSaveSetting("EXPORTEER-ONVOLLEDIGE-LESSEN", CStr(chkExporteerOnvolledigeLessen.CheckState))
