@@ -101,19 +101,19 @@ Module Module1
     ''' </summary>
     ''' <remarks></remarks>
     Public Function getDataDirFromRegister() As String
-        Dim OpleidingKEY As RegistryKey
+        Dim UNTISkoppelingKEY As RegistryKey
         'Haal de Map uit Registry
         Try
             ' CreateSubKey makes the key if it is absent. SetDataDirFromRegister opens it with
             ' OpenSubKey and depends on it being there. Any failure here returns "", so getDataDir
             ' falls back to My Documents.
-            OpleidingKEY = Registry.CurrentUser.CreateSubKey("Software\UNTISkoppeling\", RegistryKeyPermissionCheck.ReadWriteSubTree)
-            If OpleidingKEY.GetValue("Werkmap") <> Nothing Then
-                getDataDirFromRegister = OpleidingKEY.GetValue("Werkmap").ToString
+            UNTISkoppelingKEY = Registry.CurrentUser.CreateSubKey("Software\UNTISkoppeling\", RegistryKeyPermissionCheck.ReadWriteSubTree)
+            If UNTISkoppelingKEY.GetValue("Werkmap") <> Nothing Then
+                getDataDirFromRegister = UNTISkoppelingKEY.GetValue("Werkmap").ToString
             Else
                 getDataDirFromRegister = ""
             End If
-            OpleidingKEY.Close()
+            UNTISkoppelingKEY.Close()
         Catch ex As Exception
             getDataDirFromRegister = ""
         End Try
@@ -121,11 +121,11 @@ Module Module1
     ''' <summary> Schrijf werkmap in registry als Werkmap</summary>
     ''' <remarks></remarks>
     Sub SetDataDirFromRegister(ByVal sMap As String)
-        Dim OpleidingKEY As RegistryKey
+        Dim UNTISkoppelingKEY As RegistryKey
         Try
-            OpleidingKEY = Registry.CurrentUser.OpenSubKey("Software\UNTISkoppeling\", True)
-            OpleidingKEY.SetValue("Werkmap", sMap)
-            OpleidingKEY.Close()
+            UNTISkoppelingKEY = Registry.CurrentUser.OpenSubKey("Software\UNTISkoppeling\", True)
+            UNTISkoppelingKEY.SetValue("Werkmap", sMap)
+            UNTISkoppelingKEY.Close()
         Catch ex As Exception
             MessageBox.Show("Fout tijdens schrijven in registry error:" & System.Environment.NewLine & ex.Message)
         End Try

@@ -89,18 +89,18 @@ ErrorHandler:
         '           lstConversie.SetFocus
         '           txtLokaal(x).text
         '           bListChanged
-        Dim sCurrentListIndex As Short
+        Dim iCurrentListIndex As Short
 
         If lstConversie.SelectedIndex <> -1 Then
             If lstConversie.Items.Count > 0 Then
-                sCurrentListIndex = lstConversie.SelectedIndex
+                iCurrentListIndex = lstConversie.SelectedIndex
                 lstConversie.Items.RemoveAt(lstConversie.SelectedIndex)
                 bListChanged = True
                 If lstConversie.Items.Count > 0 Then
                     lstConversie.Focus()
                     ' Selects the row above the removed one. Removing row 0 gives -1, which the
                     ' next line turns into 0.
-                    lstConversie.SelectedIndex = sCurrentListIndex - 1
+                    lstConversie.SelectedIndex = iCurrentListIndex - 1
                     If lstConversie.SelectedIndex = -1 Then lstConversie.SelectedIndex = 0
                 Else
                     txtLokaal(0).Text = ""

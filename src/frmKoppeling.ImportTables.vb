@@ -12,13 +12,13 @@ Partial Friend Class frmKoppeling
     ''' </summary>
     Private Sub DoImportTables()
 
-        Dim folderbron(8) As String
+        Dim fileSource(8) As String
         Dim folderSource(8) As String
         Dim dFileName As String = ""
         Dim mypath As String
 
         '20081025 aanmaken extensie van het bestand
-        Dim tmp_extension(8) As String
+        Dim sTablename(8) As String
         Dim i As Short
         Dim aInt As Short
         Dim aCSVFile As String
@@ -27,7 +27,7 @@ Partial Friend Class frmKoppeling
         Dim sMessage As String
         Dim sSQL As String = ""
 
-        Dim tempPath(8) As String
+        Dim sTableFormats(8) As String
 
         Dim vpToDate As Date
         Dim vpFromDate As Date
@@ -54,21 +54,20 @@ Partial Friend Class frmKoppeling
                     Exit Sub
                 End If
 
-                folderbron(i) = txtCSV(i).Text
+                fileSource(i) = txtCSV(i).Text
                 ' Strips the file name and its backslash to leave the folder. For example
                 ' "C:\data\les.txt" is 15 characters; minus "les.txt" (7) and minus 1 leaves the
                 ' first 7, "C:\data".
-                folderSource(i) = Mid(folderbron(i), 1, Len(folderbron(i)) - Len(Dir(folderbron(i))) - 1)
+                folderSource(i) = Mid(fileSource(i), 1, Len(fileSource(i)) - Len(Dir(fileSource(i))) - 1)
 
                 ' 20070109 nieuwe code voor ondersteuning extensies .csv of misschien met .txt ??
                 ' ook delimiters niet alleen nog maar tab, ook ; , mogelijk maken
-                tmp_extension(i) = Dir(folderbron(i))
-                ' tmp_extension(i) holds the bare file name Dir returned. GetDelimiter gives an
-                ' empty string for a separator it cannot use; the delimiter is kept in tempPath
-                ' for MakeSchemaIni.
-                tempPath(i) = GetDelimiter(folderbron(i))
-                If tempPath(i) = "" Then
-                    sMessage = "Het bestand " + folderbron(i) + " heeft een ongeldig scheidingsteken."
+                sTablename(i) = Dir(fileSource(i))
+                ' The bare file name names the table in Schema.ini. GetDelimiter gives an empty
+                ' string for a separator it cannot use; the format is kept for MakeSchemaIni.
+                sTableFormats(i) = GetDelimiter(fileSource(i))
+                If sTableFormats(i) = "" Then
+                    sMessage = "Het bestand " + fileSource(i) + " heeft een ongeldig scheidingsteken."
                     Call algMSG(sMessage)
                     Exit Sub
                 End If
@@ -77,15 +76,15 @@ Partial Friend Class frmKoppeling
         Next i
         ' The conversion table path comes from the settings, not from the form. If the file is
         ' missing, the path is cleared, so the table is neither attached nor converted.
-        folderbron(8) = dGetSetting("Conversietabel-lokalen", "", Nothing)
-        If folderbron(8) <> "" Then
-            If Dir(folderbron(8)) <> "" Then
+        fileSource(8) = dGetSetting("Conversietabel-lokalen", "", Nothing)
+        If fileSource(8) <> "" Then
+            If Dir(fileSource(8)) <> "" Then
                 '20081025 aanmaken extensie van het bestand
-                tmp_extension(8) = Dir(folderbron(8))
-                tempPath(8) = GetDelimiter(folderbron(8))
-                folderSource(8) = Mid(folderbron(8), 1, Len(folderbron(8)) - Len(Dir(folderbron(8))) - 1)
+                sTablename(8) = Dir(fileSource(8))
+                sTableFormats(8) = GetDelimiter(fileSource(8))
+                folderSource(8) = Mid(fileSource(8), 1, Len(fileSource(8)) - Len(Dir(fileSource(8))) - 1)
             Else
-                folderbron(8) = ""
+                fileSource(8) = ""
             End If
         End If
 
@@ -103,7 +102,7 @@ Partial Friend Class frmKoppeling
         For i = 0 To 8
             ' Index 8 is the classroom conversion table from the settings. It is only imported
             ' when chkImporteer(8) is checked, the same box that enables the lesson group export.
-            If chkImporteer(i).CheckState <> System.Windows.Forms.CheckState.Unchecked And folderbron(i) <> "" Then
+            If chkImporteer(i).CheckState <> System.Windows.Forms.CheckState.Unchecked And fileSource(i) <> "" Then
                 ' Schema.ini is only rewritten when the folder differs from the previous file's
                 ' folder. MakeSchemaIni receives every file name and delimiter, so one schema
                 ' serves all files in that folder.
@@ -113,27 +112,27 @@ Partial Friend Class frmKoppeling
                     lblComment.Refresh()
                     System.Windows.Forms.Application.DoEvents()
                     ' When schema.ini cannot be written next to the source file, the file is
-                    ' copied to gsTemp and the schema is written there. folderbron(i) then points
+                    ' copied to gsTemp and the schema is written there. fileSource(i) then points
                     ' at the copy, so the attach below reads the copy.
-                    If MakeSchemaIni(dFileName, tmp_extension, tempPath) = False Then
+                    If MakeSchemaIni(dFileName, sTablename, sTableFormats) = False Then
                         Call DoCheckTemp()
                         If gsTemp <> "" Then
                             'Het Raamwerk staat op een network drive
                             'Kopieren naar temp directory en verder gaan maar !!
-                            mypath = gsTemp & VB.Right(folderbron(i), Len(folderbron(i)) - Len(folderSource(i)) - 1)
+                            mypath = gsTemp & VB.Right(fileSource(i), Len(fileSource(i)) - Len(folderSource(i)) - 1)
                             ' nu kopieren naar de temp directory
-                            My.Computer.FileSystem.CopyFile(folderbron(i), mypath, Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
+                            My.Computer.FileSystem.CopyFile(fileSource(i), mypath, Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
                             ' gsTemp must end in a backslash, because the copy path appends the
                             ' file name straight to it; this line drops that last character so the
                             ' folder has the same form as the other folderSource entries.
                             folderSource(i) = VB.Left(gsTemp, Len(gsTemp) - 1)
-                            folderbron(i) = mypath
+                            fileSource(i) = mypath
                             dFileName = folderSource(i) & "\Schema.ini"
                         End If
                         ' The second attempt runs in the temp folder, or again in the original
                         ' folder when gsTemp is empty. A second failure ends the run, but tables
                         ' filled from earlier files in this loop have already been replaced.
-                        If MakeSchemaIni(dFileName, tmp_extension, tempPath) = False Then
+                        If MakeSchemaIni(dFileName, sTablename, sTableFormats) = False Then
                             sMessage = "Aanmaken van het bestand schema.ini op " + dFileName + " is mislukt, neem contact op met uw systeembeheerder."
                             Call algMSG(sMessage)
                             Exit Sub
@@ -143,11 +142,11 @@ Partial Friend Class frmKoppeling
                     End If
                 End If
 
-                lblComment.Text = "Koppelen " & folderbron(i)
+                lblComment.Text = "Koppelen " & fileSource(i)
                 lblComment.Refresh()
                 System.Windows.Forms.Application.DoEvents()
                 'temptabel aanmaken en aanhechten
-                DoAttach(folderbron(i), Choose(i + 1, "tempRaamwerk", "tempOpl-vak", "tempDoc-vak", "tempLeerling-vak", "tempTimeTable", "tempTimeTableBasic", "tempCourseChoice", "tempLesson", "tempConversieLokalen"))
+                DoAttach(fileSource(i), Choose(i + 1, "tempRaamwerk", "tempOpl-vak", "tempDoc-vak", "tempLeerling-vak", "tempTimeTable", "tempTimeTableBasic", "tempCourseChoice", "tempLesson", "tempConversieLokalen"))
 
                 aTable = Choose(i + 1, "Raamwerk", "Opl_vak", "Doc_vak", "Leerling_vak", "TimeTable", "TimeTableBasic", "CourseChoice", "Lesson", "ConversieLokalen")
                 ' Raamwerk and Opl_vak each feed three tables, _type1 to _type3, and each is
@@ -159,7 +158,7 @@ Partial Friend Class frmKoppeling
                         For aInt = 1 To 3
                             conImport.Execute("Delete * from " & aTable & "_type" & aInt)
 
-                            lblComment.Text = "Invoegen records in: " & tmp_extension(i) & "_type" & aInt
+                            lblComment.Text = "Invoegen records in: " & sTablename(i) & "_type" & aInt
                             lblComment.Refresh()
                             System.Windows.Forms.Application.DoEvents()
                             If DoRunQuerie("INSERT_" & aTable & "_type" & aInt, "") Then
@@ -194,7 +193,7 @@ Partial Friend Class frmKoppeling
         ' Room codes are converted before the tilde checks, the filtering and all exports, so
         ' every CSV carries lokaal2. Codes without a match in ConversieLokalen keep their value
         ' because the updates use inner joins.
-        If folderbron(8) <> "" And giApp = 0 Then
+        If fileSource(8) <> "" And giApp = 0 Then
             If IsTable("tempConversieLokalen") Then
                 If IsTable("ConversieLokalen") Then
                     ' The existing table is dropped so SELECT INTO can create it again. The same

@@ -31,7 +31,7 @@ Partial Friend Class frmKoppeling
         Dim sLesgroepcode As String
         Dim sVak As String
         Dim sKlas As String
-        Dim suur As String
+        Dim sRegeltekst2 As String
         Dim sDocent As String
         Dim sToevoeging As String
         Dim sLesnr As String
@@ -250,10 +250,10 @@ Partial Friend Class frmKoppeling
                 'Gelijke Lesson, zelfde Reeks
                 If Not gevonden Then
                     '1ste record dat gelijk is, met vorig record combineren
-                    suur = Microsoft.VisualBasic.Left(sKlas, Len(sKlas) - 1) & "" & sVak
+                    sRegeltekst2 = Microsoft.VisualBasic.Left(sKlas, Len(sKlas) - 1) & "" & sVak
                     ' The update matches only Lesnr and Vak, so every class of that lesson gets
                     ' the combined code.
-                    StrSQL = "UPDATE Lesson SET Lesson.regeltekst_2 = '" & SqlTekst(suur) & "' WHERE Lesnr = " & sLesnr & " AND Vak='" & SqlTekst(sVak) & "'"
+                    StrSQL = "UPDATE Lesson SET Lesson.regeltekst_2 = '" & SqlTekst(sRegeltekst2) & "' WHERE Lesnr = " & sLesnr & " AND Vak='" & SqlTekst(sVak) & "'"
                     conImport.Execute(StrSQL)
                     gevonden = True
                 End If

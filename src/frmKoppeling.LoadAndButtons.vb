@@ -192,7 +192,7 @@ ErrorHandler:
     End Function
 
     Private Sub frmKoppeling_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
-        Dim opleiding As String
+        Dim sOpstarten As String
         Dim Resultaat As String
 
         If Not DoOpenConnection() Then
@@ -201,9 +201,9 @@ ErrorHandler:
 
         giApp = -1
 
-        opleiding = secIniGetStr("ALGEMEEN", "Opstarten", "", False, "")
-        If opleiding <> "" Then
-            giApp = CInt(opleiding)
+        sOpstarten = secIniGetStr("ALGEMEEN", "Opstarten", "", False, "")
+        If sOpstarten <> "" Then
+            giApp = CInt(sOpstarten)
         Else
             If Command() <> "" Then
                 ' When started with a parameter and no Opstarten setting, the first INI file found

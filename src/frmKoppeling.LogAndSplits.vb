@@ -127,7 +127,7 @@ L0:
   Public Function CountCharacters(ByRef sLine As String, ByRef sChar As String) As Short
     Dim i As Short
     Dim n As Short
-    Dim bInLog As Boolean
+    Dim bInQuotes As Boolean
 
     ' sLine is ByRef, so the caller's string is also cut to 1000 characters. This keeps the count
     ' within Short.
@@ -140,9 +140,9 @@ L0:
         'dit is de eenvoudigst denkbare methode
         For i = 1 To Len(sLine)
           If Mid(sLine, i, 1) = Chr(34) Then
-            bInLog = Not bInLog
+            bInQuotes = Not bInQuotes
           End If
-          If Not bInLog Then
+          If Not bInQuotes Then
             ' de regel is voorbij het " teken van de eerste vanaf positie 1
             If Mid(sLine, i, 1) = sChar Then
               n = n + 1
@@ -165,7 +165,7 @@ L0:
     Dim iVeld As Short
     Dim r1 As ADODB.Recordset
     Dim r2 As ADODB.Recordset
-    Dim sLes As String
+    Dim sKlassen As String
     Dim sLesgroepcode As String
     Dim SQL As String
     Dim cmdDelete As ADODB.Command
@@ -193,16 +193,16 @@ L0:
       pgb.Maximum = r1.RecordCount
       Do While Not r1.EOF
         sLesgroepcode = ""
-        sLes = r1.Fields("Klas").Value
+        sKlassen = r1.Fields("Klas").Value
         System.Windows.Forms.Application.DoEvents()
-        iVanaf = InStr(sLes, "~")
+        iVanaf = InStr(sKlassen, "~")
         pgb.Value = pgb.Value + 1
         If iVanaf > 0 Then
           Do While iVanaf > 0
-            sLesgroepcode = Mid(sLes, 1, iVanaf - 1)
+            sLesgroepcode = Mid(sKlassen, 1, iVanaf - 1)
             ' The remainder after the last tilde is written below, so "4A~4B~4C" gives rows 4A and
             ' 4B here and 4C afterwards.
-            sLes = Strings.Right(sLes, Len(sLes) - Len(sLesgroepcode) - 1)
+            sKlassen = Strings.Right(sKlassen, Len(sKlassen) - Len(sLesgroepcode) - 1)
             ' Empty parts from doubled tildes, as in "4A~~4B", are skipped.
             If Not sLesgroepcode = "" Then
               'schrijf een nieuwe regel met dit lesgroepcode:
@@ -216,13 +216,13 @@ L0:
               r2.Fields("Lesgroepcode").Value = sLesgroepcode
               r2.Update()
             End If
-            iVanaf = InStr(sLes, "~")
+            iVanaf = InStr(sKlassen, "~")
           Loop
         Else
           Debug.Print("Niet gevonden")
         End If
         If InStr(r1.Fields("Klas").Value, "~") > 0 Then
-          sLesgroepcode = sLes
+          sLesgroepcode = sKlassen
         Else
           sLesgroepcode = r1.Fields("Klas").Value
         End If
@@ -282,8 +282,8 @@ L0:
     Dim iVeld As Short
     Dim r1 As ADODB.Recordset
     Dim r2 As ADODB.Recordset
-    Dim sLes As String
-    Dim sLesgroepcode As String
+    Dim sLokalen As String
+    Dim sLokaal As String
     Dim SQL As String
 
     r1 = New ADODB.Recordset
@@ -305,42 +305,42 @@ L0:
     If Not r1.EOF Then
       pgb.Maximum = r1.RecordCount
       Do While Not r1.EOF
-        sLesgroepcode = ""
-        sLes = r1.Fields("Lokaal").Value
+        sLokaal = ""
+        sLokalen = r1.Fields("Lokaal").Value
         System.Windows.Forms.Application.DoEvents()
-        iVanaf = InStr(sLes, "~")
+        iVanaf = InStr(sLokalen, "~")
         pgb.Value = pgb.Value + 1
         If iVanaf > 0 Then
           Do While iVanaf > 0
-            sLesgroepcode = Mid(sLes, 1, iVanaf - 1)
-            sLes = Strings.Right(sLes, Len(sLes) - Len(sLesgroepcode) - 1)
-            If Not sLesgroepcode = "" Then
-              'schrijf een nieuwe regel met dit lesgroepcode:
+            sLokaal = Mid(sLokalen, 1, iVanaf - 1)
+            sLokalen = Strings.Right(sLokalen, Len(sLokalen) - Len(sLokaal) - 1)
+            If Not sLokaal = "" Then
+              'schrijf een nieuwe regel met dit lokaal:
               r2.AddNew()
               For iVeld = 1 To r2.Fields.Count - 1
                 r2.Fields(iVeld).Value = r1.Fields(iVeld).Value
               Next
-              r2.Fields("Lokaal").Value = sLesgroepcode
+              r2.Fields("Lokaal").Value = sLokaal
               r2.Update()
             End If
-            iVanaf = InStr(sLes, "~")
+            iVanaf = InStr(sLokalen, "~")
           Loop
         Else
           Debug.Print("Niet gevonden")
         End If
         If InStr(r1.Fields("Lokaal").Value, "~") > 0 Then
-          sLesgroepcode = sLes
+          sLokaal = sLokalen
         Else
-          sLesgroepcode = r1.Fields("Lokaal").Value
+          sLokaal = r1.Fields("Lokaal").Value
         End If
 
-        If Not sLesgroepcode = "" Then
-          'schrijf een nieuwe regel met dit lesgroepcode:
+        If Not sLokaal = "" Then
+          'schrijf een nieuwe regel met dit lokaal:
           r2.AddNew()
           For iVeld = 1 To r2.Fields.Count - 1
             r2.Fields(iVeld).Value = r1.Fields(iVeld).Value
           Next
-          r2.Fields("Lokaal").Value = sLesgroepcode
+          r2.Fields("Lokaal").Value = sLokaal
           r2.Update()
 
         End If
